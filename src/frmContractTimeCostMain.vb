@@ -1,0 +1,5 @@
+' Bare form: only the members its callers call, so that the program compiles. Written for real under its own issue.
+Public Class frmContractTimeCostMain
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,118 @@
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's forms on one UI thread, answers the modal dialogs and message boxes they
+''' open, and gives each test a fresh database.
+''' </summary>
+Public Module Ui
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private uiThread As Thread
+    Private ReadOnly handlers As New Dictionary(Of Type, Queue(Of Action(Of Form)))
+    Private ReadOnly seen As New HashSet(Of Form)
+    ''' <summary>The texts of the message boxes answered since the last Reset.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>How the next message boxes are answered (Yes, OK, No, Cancel).</summary>
+    Public Answer As DialogResult = DialogResult.Yes
+    Private theMain As MDIForm
+
+    ''' <summary>
+    ''' Runs the action on the UI thread and waits for it; its exception is thrown here.
+    ''' </summary>
+    Public Sub Run(ByVal action As Action)
+        SyncLock work
+            If uiThread Is Nothing Then
+                uiThread = New Thread(AddressOf Pump)
+                uiThread.SetApartmentState(ApartmentState.STA)
+                uiThread.IsBackground = True
+                uiThread.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     done.Set()
+                 End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The UI action did not finish.")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub Pump()
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 40}
+        AddHandler timer.Tick, AddressOf AnswerDialogs
+        timer.Start()
+        Do
+            Dim action As Action = Nothing
+            If work.TryTake(action, 20) Then action()
+            Application.DoEvents()
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' The next modal form of type T that opens is handed to the handler, which must close it.
+    ''' </summary>
+    Public Sub OnDialog(Of T As Form)(ByVal handler As Action(Of T))
+        SyncLock handlers
+            If Not handlers.ContainsKey(GetType(T)) Then handlers(GetType(T)) = New Queue(Of Action(Of Form))
+            handlers(GetType(T)).Enqueue(Sub(f) handler(DirectCast(f, T)))
+        End SyncLock
+    End Sub
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Not f.Modal OrElse seen.Contains(f) Then Continue For
+            seen.Add(f)
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
+                f.DialogResult = Answer
+                Continue For
+            End If
+            Dim handler As Action(Of Form) = Nothing
+            SyncLock handlers
+                If handlers.ContainsKey(f.GetType()) AndAlso handlers(f.GetType()).Count > 0 Then handler = handlers(f.GetType()).Dequeue()
+            End SyncLock
+            If handler Is Nothing Then
+                Messages.Add("unexpected dialog " & f.GetType().Name)
+                f.Close()
+            Else
+                handler(f)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A fresh database.mdb beside the program, the program's globals as main leaves them, and no
+    ''' answered messages or waiting dialog handlers.
+    ''' </summary>
+    Public Sub Reset(Optional ByVal licenced As Boolean = False)
+        File.Delete(Path.Combine(Application.StartupPath, "database.mdb"))
+        Messages.Clear()
+        SyncLock handlers
+            handlers.Clear()
+        End SyncLock
+        Answer = DialogResult.Yes
+        bl_licenced = licenced
+        g_str_employee = "Admin"
+        Dim conn As New clsMDBConn
+        int_ShiftID = conn.getHighestShiftNo()
+    End Sub
+
+    ''' <summary>
+    ''' The one main window of the test run (its constructor takes the port and a named mutex).
+    ''' </summary>
+    Public Function Main() As MDIForm
+        If theMain Is Nothing Then
+            theMain = New MDIForm
+            theMain.mycaller = ModuleConn.frmLogin
+            theMain.Show()
+        End If
+        Return theMain
+    End Function
+End Module
