@@ -39,7 +39,7 @@ Partial Public Class clsMDBConn
         Try
             Dim Int_Count As Integer
             Dim Bln_Found As Boolean = False
-            Str_Query = "Select time,cost,productname,productCategory from tbltimeandCost where AAActive and Productcategory = 'Prepaid' order by pposition" 'select * is wrong. causes problem if columns are added to the table
+            Str_Query = "Select ttime,cost,productname,productCategory from tbltimeandCost where AAActive and Productcategory = 'Prepaid' order by pposition" 'select * is wrong. causes problem if columns are added to the table
             MyOleDbConnection1.Open()
             MyDataAdapter = New OleDbDataAdapter(Str_Query, MyOleDbConnection1) : Dim MyDataset As New DataSet
             Int_Count = MyDataAdapter.Fill(MyDataset)
