@@ -1,0 +1,298 @@
+Imports System.IO
+Imports System.Reflection
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Postpaid work on Form1's boxes: sessions, extend, transfer, payment, other products, laptops.
+''' </summary>
+Public Class PostpaidTests
+
+    ''' <summary>
+    ''' An open shift through MDIForm's start-shift menu, box 11 named PC1 (a laptop when asked) and,
+    ''' when given, box 12 named PC2. Returns Form1. Runs on the UI thread.
+    ''' </summary>
+    Private Function Prepare(Optional ByVal laptop As Integer = 0, Optional ByVal pc2 As Boolean = False) As Form1
+        Dim db As New clsMDBConn
+        Ui.Main().MenuItem13.PerformClick()
+        db.updatePCNameandPosition("PC1", "11", "btn11", 1, laptop, "127.0.0.1")
+        If pc2 Then db.updatePCNameandPosition("PC2", "12", "btn12", 1, 0, "127.0.0.1")
+        db.AddnewProductsandPrices("Coke", "Drinks", "12.50", "15")
+        Ui.Messages.Clear()
+        Return Ui.Main().MdiChildren.OfType(Of Form1)().First()
+    End Function
+
+    ''' <summary>Clicks a box in a mode, then puts the mode back to New session.</summary>
+    Private Sub ClickBox(ByVal f As Form1, ByVal mode As RadioButton, ByVal box As Button)
+        mode.Checked = True
+        Try
+            box.PerformClick()
+        Finally
+            f.RdoNewtime.Checked = True
+        End Try
+    End Sub
+
+    Private Sub OpenSession(ByVal f As Form1, ByVal name As String)
+        Ui.OnDialog(Of frmNewSessionPost)(Sub(d)
+                                              d.txtCustName.Text = name
+                                              d.btnOk.PerformClick()
+                                              d.Close()
+                                          End Sub)
+        ClickBox(f, f.RdoNewtime, f.btn11)
+    End Sub
+
+    ''' <summary>A double click on a grid, as the operator picks a row.</summary>
+    Private Sub DoubleClick(ByVal grid As Control)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    Private Function Rows(ByVal sql As String) As DataTable
+        Dim t As New DataTable
+        Using conn As New SqliteConnection("Data Source=" & Path.Combine(Application.StartupPath, "database.mdb"))
+            conn.Open()
+            Using a As New SqliteDataAdapter(sql, conn)
+                a.Fill(t)
+            End Using
+        End Using
+        Return t
+    End Function
+
+    ''' <summary>Edit cost on box 11, double click on its row, then the payment form handler.</summary>
+    Private Sub EditCost(ByVal f As Form1, ByVal pay As Action(Of frmSellDebtor))
+        Ui.OnDialog(Of FrmUnpaidAcctsPC)(Sub(d)
+                                             DoubleClick(d.DataGrid1)
+                                             d.Close()
+                                         End Sub)
+        Ui.OnDialog(Of frmSellDebtor)(Sub(d)
+                                          pay(d)
+                                          d.Close()
+                                      End Sub)
+        ClickBox(f, f.RdoCharge, f.btn11)
+    End Sub
+
+    <Fact>
+    Public Sub NewSessionShowsOnBoxAndInTblTempDebtors()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   OpenSession(f, "")
+                   Assert.Contains("Customer's name required!", Ui.Messages)
+                   Assert.Equal(0, Rows("select * from tblTempDebtors").Rows.Count)
+                   OpenSession(f, "Ann")
+                   Dim t As DataTable = Rows("select CustomerName, PPassword, LoggedOff, ShiftID from tblTempDebtors where PCName = 'PC1'")
+                   Assert.Equal("Ann", t.Rows(0)(0))
+                   Assert.False(CBool(t.Rows(0)(2)))
+                   Assert.Equal(CLng(int_ShiftID), CLng(t.Rows(0)(3)))
+                   Assert.Equal("PC1" & vbLf & "Ready for use" & vbLf & "PSWD:" & t.Rows(0)(1), f.btn11.Text)
+                   Assert.Equal(Color.MediumSeaGreen, f.btn11.BackColor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LogOffStopsTheTimeAndExtendAddsItAgain()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   Dim db As New clsMDBConn
+                   OpenSession(f, "Ann")
+                   Dim pswd As String = db.getlatestDebtorNameID("PC1")(0)
+                   Ui.OnDialog(Of frmExtendTimePost)(Sub(d)
+                                                         d.BtnLogOff.PerformClick()
+                                                         d.Close()
+                                                     End Sub)
+                   ClickBox(f, f.RdoLogOff, f.btn11)
+                   ' The client's usage report, stored as MDIForm stores it.
+                   db.UploadtimeInTempDebtors(pswd, 600, 5, "PC1", 0, 0, 0, 0)
+                   Assert.Equal(0, db.getTimeusedfromtempDebtorsknowingPSWD(pswd))
+                   Ui.OnDialog(Of frmExtendTimePost)(Sub(d)
+                                                         d.btnOk.PerformClick()
+                                                         d.Close()
+                                                     End Sub)
+                   ClickBox(f, f.RdoLogOff, f.btn11)
+                   Assert.Contains("Session extended!", Ui.Messages)
+                   Assert.Equal("PC1" & vbLf & "Ready2continue" & vbLf & "PSWD:" & pswd, f.btn11.Text)
+                   db.UploadtimeInTempDebtors(pswd, 600, 5, "PC1", 0, 0, 0, 0)
+                   Assert.Equal(600, db.getTimeusedfromtempDebtorsknowingPSWD(pswd))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TransferMovesTheSessionToAFreePC()
+        Ui.Reset(True)
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare(0, True)
+                   Dim db As New clsMDBConn
+                   OpenSession(f, "Ann")
+                   db.MakePCBusy("PC1", -1)
+                   Ui.OnDialog(Of frmtransferPost)(Sub(d)
+                                                       Assert.Equal({"PC2"}, d.cboPCName.Items.Cast(Of String)().ToArray())
+                                                       d.cboPCName.Text = "PC2"
+                                                       d.btnOk.PerformClick()
+                                                       d.Close()
+                                                   End Sub)
+                   ClickBox(f, f.RdoTransfer, f.btn11)
+                   Assert.Equal("PC2", Rows("select PCName from tblTempDebtors").Rows(0)(0))
+                   Assert.Equal(0, db.CheckIFPCISBusyinTblPCs("PC1"))
+                   Assert.Equal(1, db.CheckIFPCISBusyinTblPCs("PC2"))
+                   Assert.Equal("PC1", f.btn11.Text)
+                   Assert.StartsWith("PC2" & vbLf & "Ready for use", f.btn12.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TransferIsRefusedForALaptopAndABusyOrMissingTarget()
+        Ui.Reset(True)
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare(0, True)
+                   Dim db As New clsMDBConn
+                   OpenSession(f, "Ann")
+                   db.MakePCBusy("PC2", -1)
+                   Ui.OnDialog(Of frmtransferPost)(Sub(d)
+                                                       d.btnOk.PerformClick()
+                                                       d.cboPCName.Text = "PC2"
+                                                       d.btnOk.PerformClick()
+                                                       d.Close()
+                                                   End Sub)
+                   ClickBox(f, f.RdoTransfer, f.btn11)
+                   Assert.Equal({"PC to transfer to required!", "PC2 is busy!"}, Ui.Messages.ToArray())
+                   Assert.Equal("PC1", Rows("select PCName from tblTempDebtors").Rows(0)(0))
+                   db.updatePCNameandPosition("PC1", "11", "btn11", 1, 1, "127.0.0.1")
+                   ClickBox(f, f.RdoTransfer, f.btn11)
+                   Assert.Equal("Cannot transfer a laptop!", Ui.Messages.Last())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentAcceptedPostsToTblSalesAndFreesThePC()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   Dim db As New clsMDBConn
+                   OpenSession(f, "Ann")
+                   Dim pswd As String = db.getlatestDebtorNameID("PC1")(0)
+                   db.UploadtimeInTempDebtors(pswd, 1800, 5, "PC1", 0, 0, 0, 0)
+                   db.MakePCBusy("PC1", -1)
+                   Ui.OnDialog(Of frmCategory)(Sub(d)
+                                                   d.btnOk.PerformClick()
+                                                   d.Close()
+                                               End Sub)
+                   Ui.OnDialog(Of frmAmountOwing)(Sub(d)
+                                                      Assert.Equal("00:30:00", d.lblPCUseTime.Text)
+                                                      Assert.Equal("17.50", d.lblAmountOwed.Text)
+                                                      d.btnPay.PerformClick()
+                                                  End Sub)
+                   EditCost(f, Sub(d)
+                                   d.txtCat.Text = "d"
+                                   Assert.Equal("Coke", d.CombProductName.Text)
+                                   d.btnSave.PerformClick()
+                                   d.btnPayment.PerformClick()
+                               End Sub)
+                   Dim t As DataTable = Rows("select ProductName, ProductCatGry, Amount, ShiftID from tblSales order by ID")
+                   Assert.Equal(2, t.Rows.Count)
+                   Assert.Equal({"Coke ", "Drinks", "12.5", CStr(int_ShiftID)}, t.Rows(0).ItemArray.Select(Function(x) CStr(x)).ToArray())
+                   Assert.Equal({"PC1", "PayAfterPCUse", "5", CStr(int_ShiftID)}, t.Rows(1).ItemArray.Select(Function(x) CStr(x)).ToArray())
+                   Assert.Equal(0, Rows("select * from tblTempDebtors").Rows.Count)
+                   Assert.Equal(0, db.CheckIFPCISBusyinTblPCs("PC1"))
+                   Assert.Equal("PC1", f.btn11.Text)
+                   Assert.Equal(Color.Black, f.btn11.BackColor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentCancelledLeavesEverythingAsItWas()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   Dim db As New clsMDBConn
+                   OpenSession(f, "Ann")
+                   db.UploadtimeInTempDebtors(db.getlatestDebtorNameID("PC1")(0), 1800, 5, "PC1", 0, 0, 0, 0)
+                   db.MakePCBusy("PC1", -1)
+                   Ui.OnDialog(Of frmAmountOwing)(Sub(d) d.btnCancel.PerformClick())
+                   EditCost(f, Sub(d) d.btnPayment.PerformClick())
+                   Assert.Equal(0, Rows("select * from tblSales").Rows.Count)
+                   Assert.Equal(1, Rows("select * from tblTempDebtors").Rows.Count)
+                   Assert.Equal(1, db.CheckIFPCISBusyinTblPCs("PC1"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentIsRefusedForANonNumericChargeOrNoData()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   OpenSession(f, "Ann")
+                   ' Nothing used and nothing sold, taken from the Operations menu's list.
+                   Ui.OnDialog(Of frmAllunpaidaccts)(Sub(d)
+                                                         DoubleClick(d.DataGrid1)
+                                                         d.Close()
+                                                     End Sub)
+                   Ui.OnDialog(Of frmSellDebtor)(Sub(d)
+                                                     d.btnPayment.PerformClick()
+                                                     d.Close()
+                                                 End Sub)
+                   Ui.Main().MenuItem20.PerformClick()
+                   Assert.Equal({"No data to process!"}, Ui.Messages.ToArray())
+                   Dim db As New clsMDBConn
+                   db.UploadtimeInTempDebtors(db.getlatestDebtorNameID("PC1")(0), 1800, 5, "PC1", 0, 0, 0, 0)
+                   EditCost(f, Sub(d)
+                                   d.txtCharge.Text = "five"
+                                   d.btnPayment.PerformClick()
+                               End Sub)
+                   Assert.Equal("PC Use charge must be numeric!", Ui.Messages.Last())
+                   Assert.Equal(0, Rows("select * from tblSales").Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OtherProductsEndInTblSalesForTheShift()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   Ui.OnDialog(Of FrmOtherProducts)(Sub(d)
+                                                        d.btnPayment.PerformClick()
+                                                        d.CombProductName.SelectedIndex = 0
+                                                        d.txtQty.Text = "two"
+                                                        d.btnSave.PerformClick()
+                                                        d.txtQty.Text = "2"
+                                                        d.txtDisc.Text = "30"
+                                                        d.txtCommentOther.Text = "promo"
+                                                        d.btnSave.PerformClick()
+                                                        d.txtDisc.Text = "0"
+                                                        d.txtCommentOther.Text = ""
+                                                        d.btnSave.PerformClick()
+                                                        Assert.Equal("25.00", d.lbltotalAmntOwed.Text)
+                                                        d.btnPayment.PerformClick()
+                                                        d.Close()
+                                                    End Sub)
+                   f.btnSellother.PerformClick()
+                   Assert.Equal({"No data to process!", "Quantity must be numeric!", "Discount cannot be greater than cost price!", "Amount owed by customer: R 25.00" & vbLf & "Accept payment?"}, Ui.Messages.ToArray())
+                   Dim t As DataTable = Rows("select ProductName, qnty, Amount, ShiftID from tblSales")
+                   Assert.Equal({"Coke ", "2", "25", CStr(int_ShiftID)}, t.Rows(0).ItemArray.Select(Function(x) CStr(x)).ToArray())
+                   Assert.Equal(0, Rows("select * from tblTempSalesImmidiate").Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LaptopBoxTimeGrowsByOneIncrementPerTimerRound()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare(1)
+                   Dim db As New clsMDBConn
+                   Ui.OnDialog(Of frmNewSessionPostLaptop)(Sub(d)
+                                                               d.txtCustName.Text = "Ben"
+                                                               d.btnOk.PerformClick()
+                                                               d.Close()
+                                                           End Sub)
+                   ClickBox(f, f.RdoNewtime, f.btn11)
+                   Dim pswd As String = db.getlatestDebtorNameID("PC1")(0)
+                   Assert.Equal(Color.Gray, f.btn11.BackColor)
+                   Dim before As Integer = db.getTimeusedfromtempDebtorsknowingPSWD(pswd)
+                   f.queryandupdatedatabase()
+                   Assert.Equal(before + 15, db.getTimeusedfromtempDebtorsknowingPSWD(pswd))
+                   f.queryandupdatedatabase()
+                   Assert.Equal(before + 30, db.getTimeusedfromtempDebtorsknowingPSWD(pswd))
+                   Dim used() As String = db.getLaptoptimeusedfromtbltempdebtors(pswd).Split(","c)
+                   Assert.Equal("PC1" & vbLf & New ClsGeneral().hhmmssConverter(CInt(used(0))) & vbLf & "R " & Format(CDbl(used(1)), "#0.00") & vbLf & "LaptopID:" & pswd, f.btn11.Text)
+                   Assert.Equal(Color.Gray, f.btn11.BackColor)
+               End Sub)
+    End Sub
+End Class
