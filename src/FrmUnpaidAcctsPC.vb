@@ -171,8 +171,6 @@ Public Class FrmUnpaidAcctsPC
         If int_DGrowcount >= 0 Then
             With Me.DataGrid1
                 .DataSource = ds_payBF.Tables(0)
-                ' Expand(-1) expands every row.
-                .Expand(-1)
             End With
         End If
     End Sub

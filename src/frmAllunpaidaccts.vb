@@ -162,7 +162,6 @@ Public Class frmAllunpaidaccts
             With Me.DataGrid1
                 .DataSource = DS.Tables(0)
 
-                .Expand(-1)
             End With
         End If
 

@@ -154,8 +154,6 @@ Public Class frmExtendTimePost
         If int_DGrowcount >= 0 Then
             With DataGrid1
                 .DataSource = dsGrid.Tables(0)
-                ' -1 expands every row.
-                .Expand(-1)
             End With
         End If
 

@@ -209,8 +209,6 @@ Public Class frmSellDebtor
         If (int_DGrowcount >= 0) Then
             With DataGrid1
                 .DataSource = dsOtherproducts.Tables(0)
-                ' Expand(-1) expands every row.
-                .Expand(-1)
             End With
         End If
         displaysum()
@@ -593,6 +591,7 @@ Public Class frmSellDebtor
             'log them off
             Dim blssuccessful As Boolean
             Dim reader As New clsMDBConn
+            btn = Application.OpenForms.OfType(Of Form1)().First().Controls.Find(reader.getCmndBox(str_PCinquestion), True)(0)
 
             'take off the prefix at start of btnname and look up the pc
             Dim btnNameWithoutPC As String = btn.Name.Substring(3)

@@ -6,10 +6,19 @@ Imports Mono.Data.Sqlite
 ''' Postpaid work on Form1's boxes: sessions, extend, transfer, payment, other products, laptops.
 ''' </summary>
 Public Class PostpaidTests
+    Implements IDisposable
+
+    ''' <summary>The dialogs handled, disposed after the test: Mono's finalizer of an undisposed
+    ''' dialog lays out its owner from the finalizer thread and can end the process.</summary>
+    Private ReadOnly dialogs As New List(Of Form)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub() dialogs.ForEach(Sub(d) d.Dispose()))
+    End Sub
 
     ''' <summary>
-    ''' An open shift through MDIForm's start-shift menu, box 11 named PC1 (a laptop when asked) and,
-    ''' when given, box 12 named PC2. Returns Form1. Runs on the UI thread.
+    ''' An open shift through MDIForm's start-shift menu, box 11 named PC1 (a laptop when asked),
+    ''' when asked box 12 named PC2, and one product. Returns Form1. Runs on the UI thread.
     ''' </summary>
     Private Function Prepare(Optional ByVal laptop As Integer = 0, Optional ByVal pc2 As Boolean = False) As Form1
         Dim db As New clsMDBConn
@@ -31,18 +40,50 @@ Public Class PostpaidTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs the action on a dialog once the dialog handler has returned, then closes the dialog: the
+    ''' test support answers dialogs from a timer that, under Mono, does not tick again while its
+    ''' handler runs, so message boxes and dialogs opened inside the handler would wait forever.
+    ''' </summary>
+    Private Sub Later(ByVal d As Form, ByVal act As Action)
+        dialogs.Add(d)
+        d.BeginInvoke(New MethodInvoker(Sub()
+                                            Try
+                                                act()
+                                            Finally
+                                                d.Close()
+                                            End Try
+                                        End Sub))
+    End Sub
+
     Private Sub OpenSession(ByVal f As Form1, ByVal name As String)
-        Ui.OnDialog(Of frmNewSessionPost)(Sub(d)
-                                              d.txtCustName.Text = name
-                                              d.btnOk.PerformClick()
-                                              d.Close()
-                                          End Sub)
+        Ui.OnDialog(Of frmNewSessionPost)(Sub(d) Later(d, Sub()
+                                                              d.txtCustName.Text = name
+                                                              d.btnOk.PerformClick()
+                                                          End Sub))
         ClickBox(f, f.RdoNewtime, f.btn11)
     End Sub
+
+    ''' <summary>A session on PC1 with half an hour used for R 5, as the client reports it.</summary>
+    Private Function UsedSession(ByVal f As Form1) As String
+        Dim db As New clsMDBConn
+        OpenSession(f, "Ann")
+        Dim pswd As String = db.getlatestDebtorNameID("PC1")(0)
+        db.UploadtimeInTempDebtors(pswd, 1800, 5, "PC1", 0, 0, 0, 0)
+        db.MakePCBusy("PC1", -1)
+        Return pswd
+    End Function
 
     ''' <summary>A double click on a grid, as the operator picks a row.</summary>
     Private Sub DoubleClick(ByVal grid As Control)
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Edit cost on box 11, a double click on its row, then the payment form's action.</summary>
+    Private Sub EditCost(ByVal f As Form1, ByVal pay As Action(Of frmSellDebtor))
+        Ui.OnDialog(Of FrmUnpaidAcctsPC)(Sub(d) Later(d, Sub() DoubleClick(d.DataGrid1)))
+        Ui.OnDialog(Of frmSellDebtor)(Sub(d) Later(d, Sub() pay(d)))
+        ClickBox(f, f.RdoCharge, f.btn11)
     End Sub
 
     Private Function Rows(ByVal sql As String) As DataTable
@@ -56,18 +97,9 @@ Public Class PostpaidTests
         Return t
     End Function
 
-    ''' <summary>Edit cost on box 11, double click on its row, then the payment form handler.</summary>
-    Private Sub EditCost(ByVal f As Form1, ByVal pay As Action(Of frmSellDebtor))
-        Ui.OnDialog(Of FrmUnpaidAcctsPC)(Sub(d)
-                                             DoubleClick(d.DataGrid1)
-                                             d.Close()
-                                         End Sub)
-        Ui.OnDialog(Of frmSellDebtor)(Sub(d)
-                                          pay(d)
-                                          d.Close()
-                                      End Sub)
-        ClickBox(f, f.RdoCharge, f.btn11)
-    End Sub
+    Private Function Row(ByVal sql As String, Optional ByVal n As Integer = 0) As String()
+        Return Rows(sql).Rows(n).ItemArray.Select(Function(x) CStr(x)).ToArray()
+    End Function
 
     <Fact>
     Public Sub NewSessionShowsOnBoxAndInTblTempDebtors()
@@ -75,14 +107,12 @@ Public Class PostpaidTests
         Ui.Run(Sub()
                    Dim f As Form1 = Prepare()
                    OpenSession(f, "")
-                   Assert.Contains("Customer's name required!", Ui.Messages)
+                   Assert.Equal({"Customer's name required!"}, Ui.Messages.ToArray())
                    Assert.Equal(0, Rows("select * from tblTempDebtors").Rows.Count)
                    OpenSession(f, "Ann")
-                   Dim t As DataTable = Rows("select CustomerName, PPassword, LoggedOff, ShiftID from tblTempDebtors where PCName = 'PC1'")
-                   Assert.Equal("Ann", t.Rows(0)(0))
-                   Assert.False(CBool(t.Rows(0)(2)))
-                   Assert.Equal(CLng(int_ShiftID), CLng(t.Rows(0)(3)))
-                   Assert.Equal("PC1" & vbLf & "Ready for use" & vbLf & "PSWD:" & t.Rows(0)(1), f.btn11.Text)
+                   Dim r() As String = Row("select CustomerName, PPassword, LoggedOff, ShiftID from tblTempDebtors where PCName = 'PC1'")
+                   Assert.Equal({"Ann", r(1), "False", int_ShiftID}, r)
+                   Assert.Equal("PC1" & vbLf & "Ready for use" & vbLf & "PSWD:" & r(1), f.btn11.Text)
                    Assert.Equal(Color.MediumSeaGreen, f.btn11.BackColor)
                End Sub)
     End Sub
@@ -95,20 +125,14 @@ Public Class PostpaidTests
                    Dim db As New clsMDBConn
                    OpenSession(f, "Ann")
                    Dim pswd As String = db.getlatestDebtorNameID("PC1")(0)
-                   Ui.OnDialog(Of frmExtendTimePost)(Sub(d)
-                                                         d.BtnLogOff.PerformClick()
-                                                         d.Close()
-                                                     End Sub)
+                   Ui.OnDialog(Of frmExtendTimePost)(Sub(d) Later(d, Sub() d.BtnLogOff.PerformClick()))
                    ClickBox(f, f.RdoLogOff, f.btn11)
                    ' The client's usage report, stored as MDIForm stores it.
                    db.UploadtimeInTempDebtors(pswd, 600, 5, "PC1", 0, 0, 0, 0)
                    Assert.Equal(0, db.getTimeusedfromtempDebtorsknowingPSWD(pswd))
-                   Ui.OnDialog(Of frmExtendTimePost)(Sub(d)
-                                                         d.btnOk.PerformClick()
-                                                         d.Close()
-                                                     End Sub)
+                   Ui.OnDialog(Of frmExtendTimePost)(Sub(d) Later(d, Sub() d.btnOk.PerformClick()))
                    ClickBox(f, f.RdoLogOff, f.btn11)
-                   Assert.Contains("Session extended!", Ui.Messages)
+                   Assert.Equal("Session extended!", Ui.Messages.Last())
                    Assert.Equal("PC1" & vbLf & "Ready2continue" & vbLf & "PSWD:" & pswd, f.btn11.Text)
                    db.UploadtimeInTempDebtors(pswd, 600, 5, "PC1", 0, 0, 0, 0)
                    Assert.Equal(600, db.getTimeusedfromtempDebtorsknowingPSWD(pswd))
@@ -121,16 +145,16 @@ Public Class PostpaidTests
         Ui.Run(Sub()
                    Dim f As Form1 = Prepare(0, True)
                    Dim db As New clsMDBConn
-                   OpenSession(f, "Ann")
-                   db.MakePCBusy("PC1", -1)
-                   Ui.OnDialog(Of frmtransferPost)(Sub(d)
-                                                       Assert.Equal({"PC2"}, d.cboPCName.Items.Cast(Of String)().ToArray())
-                                                       d.cboPCName.Text = "PC2"
-                                                       d.btnOk.PerformClick()
-                                                       d.Close()
-                                                   End Sub)
+                   Dim offered() As String = Nothing
+                   UsedSession(f)
+                   Ui.OnDialog(Of frmtransferPost)(Sub(d) Later(d, Sub()
+                                                                       offered = d.cboPCName.Items.Cast(Of String)().ToArray()
+                                                                       d.cboPCName.Text = "PC2"
+                                                                       d.btnOk.PerformClick()
+                                                                   End Sub))
                    ClickBox(f, f.RdoTransfer, f.btn11)
-                   Assert.Equal("PC2", Rows("select PCName from tblTempDebtors").Rows(0)(0))
+                   Assert.Equal({"PC2"}, offered)
+                   Assert.Equal({"PC2", "1800"}, Row("select PCName, Timeusedup from tblTempDebtors"))
                    Assert.Equal(0, db.CheckIFPCISBusyinTblPCs("PC1"))
                    Assert.Equal(1, db.CheckIFPCISBusyinTblPCs("PC2"))
                    Assert.Equal("PC1", f.btn11.Text)
@@ -146,15 +170,14 @@ Public Class PostpaidTests
                    Dim db As New clsMDBConn
                    OpenSession(f, "Ann")
                    db.MakePCBusy("PC2", -1)
-                   Ui.OnDialog(Of frmtransferPost)(Sub(d)
-                                                       d.btnOk.PerformClick()
-                                                       d.cboPCName.Text = "PC2"
-                                                       d.btnOk.PerformClick()
-                                                       d.Close()
-                                                   End Sub)
+                   Ui.OnDialog(Of frmtransferPost)(Sub(d) Later(d, Sub()
+                                                                       d.btnOk.PerformClick()
+                                                                       d.cboPCName.Text = "PC2"
+                                                                       d.btnOk.PerformClick()
+                                                                   End Sub))
                    ClickBox(f, f.RdoTransfer, f.btn11)
                    Assert.Equal({"PC to transfer to required!", "PC2 is busy!"}, Ui.Messages.ToArray())
-                   Assert.Equal("PC1", Rows("select PCName from tblTempDebtors").Rows(0)(0))
+                   Assert.Equal("PC1", Row("select PCName from tblTempDebtors")(0))
                    db.updatePCNameandPosition("PC1", "11", "btn11", 1, 1, "127.0.0.1")
                    ClickBox(f, f.RdoTransfer, f.btn11)
                    Assert.Equal("Cannot transfer a laptop!", Ui.Messages.Last())
@@ -167,33 +190,60 @@ Public Class PostpaidTests
         Ui.Run(Sub()
                    Dim f As Form1 = Prepare()
                    Dim db As New clsMDBConn
-                   OpenSession(f, "Ann")
-                   Dim pswd As String = db.getlatestDebtorNameID("PC1")(0)
-                   db.UploadtimeInTempDebtors(pswd, 1800, 5, "PC1", 0, 0, 0, 0)
-                   db.MakePCBusy("PC1", -1)
-                   Ui.OnDialog(Of frmCategory)(Sub(d)
-                                                   d.btnOk.PerformClick()
-                                                   d.Close()
-                                               End Sub)
-                   Ui.OnDialog(Of frmAmountOwing)(Sub(d)
-                                                      Assert.Equal("00:30:00", d.lblPCUseTime.Text)
-                                                      Assert.Equal("17.50", d.lblAmountOwed.Text)
-                                                      d.btnPay.PerformClick()
-                                                  End Sub)
+                   Dim picked As String = Nothing
+                   Dim owing() As String = Nothing
+                   UsedSession(f)
+                   ' Typing in the category box opens the product list; the pick comes back.
+                   Ui.OnDialog(Of frmCategory)(Sub(d) Later(d, Sub() d.btnOk.PerformClick()))
+                   Ui.OnDialog(Of frmAmountOwing)(Sub(d) Later(d, Sub()
+                                                                      owing = {d.lblPCUseTime.Text, d.lblAmountOwed.Text}
+                                                                      d.btnPay.PerformClick()
+                                                                  End Sub))
                    EditCost(f, Sub(d)
                                    d.txtCat.Text = "d"
-                                   Assert.Equal("Coke", d.CombProductName.Text)
+                                   picked = d.CombProductName.Text
                                    d.btnSave.PerformClick()
                                    d.btnPayment.PerformClick()
                                End Sub)
-                   Dim t As DataTable = Rows("select ProductName, ProductCatGry, Amount, ShiftID from tblSales order by ID")
-                   Assert.Equal(2, t.Rows.Count)
-                   Assert.Equal({"Coke ", "Drinks", "12.5", CStr(int_ShiftID)}, t.Rows(0).ItemArray.Select(Function(x) CStr(x)).ToArray())
-                   Assert.Equal({"PC1", "PayAfterPCUse", "5", CStr(int_ShiftID)}, t.Rows(1).ItemArray.Select(Function(x) CStr(x)).ToArray())
+                   Assert.Equal("Coke", picked)
+                   Assert.Equal({"00:30:00", "17.50"}, owing)
+                   Dim sql As String = "select ProductName, ProductCatGry, Amount, ShiftID from tblSales order by ID"
+                   Assert.Equal({"Coke ", "Drinks", "12.5", int_ShiftID}, Row(sql))
+                   Assert.Equal({"PC1", "PayAfterPCUse", "5", int_ShiftID}, Row(sql, 1))
                    Assert.Equal(0, Rows("select * from tblTempDebtors").Rows.Count)
                    Assert.Equal(0, db.CheckIFPCISBusyinTblPCs("PC1"))
                    Assert.Equal("PC1", f.btn11.Text)
                    Assert.Equal(Color.Black, f.btn11.BackColor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentFromTheUnprocessedListFreesThePCOfThatSession()
+        Ui.Reset(True)
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare(0, True)
+                   Dim db As New clsMDBConn
+                   Ui.OnDialog(Of frmNewSessionPost)(Sub(d) Later(d, Sub()
+                                                                         d.txtCustName.Text = "Bob"
+                                                                         d.btnOk.PerformClick()
+                                                                     End Sub))
+                   ClickBox(f, f.RdoNewtime, f.btn12)
+                   db.UploadtimeInTempDebtors(db.getlatestDebtorNameID("PC2")(0), 600, 5, "PC2", 0, 0, 0, 0)
+                   db.MakePCBusy("PC2", -1)
+                   UsedSession(f)
+                   ' The list shows the newest session first; the second row is PC2's.
+                   Ui.OnDialog(Of frmAllunpaidaccts)(Sub(d) Later(d, Sub()
+                                                                         d.DataGrid1.CurrentCell = New DataGridCell(1, 0)
+                                                                         DoubleClick(d.DataGrid1)
+                                                                     End Sub))
+                   Ui.OnDialog(Of frmSellDebtor)(Sub(d) Later(d, Sub() d.btnPayment.PerformClick()))
+                   Ui.OnDialog(Of frmAmountOwing)(Sub(d) Later(d, Sub() d.btnPay.PerformClick()))
+                   Ui.Main().MenuItem20.PerformClick()
+                   Assert.Equal({"PC1"}, Row("select PCName from tblTempDebtors"))
+                   Assert.Equal(0, db.CheckIFPCISBusyinTblPCs("PC2"))
+                   Assert.Equal(1, db.CheckIFPCISBusyinTblPCs("PC1"))
+                   Assert.Equal("PC2", f.btn12.Text)
+                   Assert.StartsWith("PC1" & vbLf & "Ready for use", f.btn11.Text)
                End Sub)
     End Sub
 
@@ -203,11 +253,14 @@ Public Class PostpaidTests
         Ui.Run(Sub()
                    Dim f As Form1 = Prepare()
                    Dim db As New clsMDBConn
-                   OpenSession(f, "Ann")
-                   db.UploadtimeInTempDebtors(db.getlatestDebtorNameID("PC1")(0), 1800, 5, "PC1", 0, 0, 0, 0)
-                   db.MakePCBusy("PC1", -1)
-                   Ui.OnDialog(Of frmAmountOwing)(Sub(d) d.btnCancel.PerformClick())
+                   Dim shown As Boolean = False
+                   UsedSession(f)
+                   Ui.OnDialog(Of frmAmountOwing)(Sub(d) Later(d, Sub()
+                                                                      shown = True
+                                                                      d.btnCancel.PerformClick()
+                                                                  End Sub))
                    EditCost(f, Sub(d) d.btnPayment.PerformClick())
+                   Assert.True(shown)
                    Assert.Equal(0, Rows("select * from tblSales").Rows.Count)
                    Assert.Equal(1, Rows("select * from tblTempDebtors").Rows.Count)
                    Assert.Equal(1, db.CheckIFPCISBusyinTblPCs("PC1"))
@@ -221,18 +274,11 @@ Public Class PostpaidTests
                    Dim f As Form1 = Prepare()
                    OpenSession(f, "Ann")
                    ' Nothing used and nothing sold, taken from the Operations menu's list.
-                   Ui.OnDialog(Of frmAllunpaidaccts)(Sub(d)
-                                                         DoubleClick(d.DataGrid1)
-                                                         d.Close()
-                                                     End Sub)
-                   Ui.OnDialog(Of frmSellDebtor)(Sub(d)
-                                                     d.btnPayment.PerformClick()
-                                                     d.Close()
-                                                 End Sub)
+                   Ui.OnDialog(Of frmAllunpaidaccts)(Sub(d) Later(d, Sub() DoubleClick(d.DataGrid1)))
+                   Ui.OnDialog(Of frmSellDebtor)(Sub(d) Later(d, Sub() d.btnPayment.PerformClick()))
                    Ui.Main().MenuItem20.PerformClick()
                    Assert.Equal({"No data to process!"}, Ui.Messages.ToArray())
-                   Dim db As New clsMDBConn
-                   db.UploadtimeInTempDebtors(db.getlatestDebtorNameID("PC1")(0), 1800, 5, "PC1", 0, 0, 0, 0)
+                   UsedSession(f)
                    EditCost(f, Sub(d)
                                    d.txtCharge.Text = "five"
                                    d.btnPayment.PerformClick()
@@ -247,26 +293,26 @@ Public Class PostpaidTests
         Ui.Reset()
         Ui.Run(Sub()
                    Dim f As Form1 = Prepare()
-                   Ui.OnDialog(Of FrmOtherProducts)(Sub(d)
-                                                        d.btnPayment.PerformClick()
-                                                        d.CombProductName.SelectedIndex = 0
-                                                        d.txtQty.Text = "two"
-                                                        d.btnSave.PerformClick()
-                                                        d.txtQty.Text = "2"
-                                                        d.txtDisc.Text = "30"
-                                                        d.txtCommentOther.Text = "promo"
-                                                        d.btnSave.PerformClick()
-                                                        d.txtDisc.Text = "0"
-                                                        d.txtCommentOther.Text = ""
-                                                        d.btnSave.PerformClick()
-                                                        Assert.Equal("25.00", d.lbltotalAmntOwed.Text)
-                                                        d.btnPayment.PerformClick()
-                                                        d.Close()
-                                                    End Sub)
+                   Dim total As String = Nothing
+                   Ui.OnDialog(Of FrmOtherProducts)(Sub(d) Later(d, Sub()
+                                                                        d.btnPayment.PerformClick()
+                                                                        d.CombProductName.SelectedIndex = 0
+                                                                        d.txtQty.Text = "two"
+                                                                        d.btnSave.PerformClick()
+                                                                        d.txtQty.Text = "2"
+                                                                        d.txtDisc.Text = "30"
+                                                                        d.txtCommentOther.Text = "promo"
+                                                                        d.btnSave.PerformClick()
+                                                                        d.txtDisc.Text = "0"
+                                                                        d.txtCommentOther.Text = ""
+                                                                        d.btnSave.PerformClick()
+                                                                        total = d.lbltotalAmntOwed.Text
+                                                                        d.btnPayment.PerformClick()
+                                                                    End Sub))
                    f.btnSellother.PerformClick()
+                   Assert.Equal("25.00", total)
                    Assert.Equal({"No data to process!", "Quantity must be numeric!", "Discount cannot be greater than cost price!", "Amount owed by customer: R 25.00" & vbLf & "Accept payment?"}, Ui.Messages.ToArray())
-                   Dim t As DataTable = Rows("select ProductName, qnty, Amount, ShiftID from tblSales")
-                   Assert.Equal({"Coke ", "2", "25", CStr(int_ShiftID)}, t.Rows(0).ItemArray.Select(Function(x) CStr(x)).ToArray())
+                   Assert.Equal({"Coke ", "2", "25", int_ShiftID}, Row("select ProductName, qnty, Amount, ShiftID from tblSales"))
                    Assert.Equal(0, Rows("select * from tblTempSalesImmidiate").Rows.Count)
                End Sub)
     End Sub
@@ -277,11 +323,10 @@ Public Class PostpaidTests
         Ui.Run(Sub()
                    Dim f As Form1 = Prepare(1)
                    Dim db As New clsMDBConn
-                   Ui.OnDialog(Of frmNewSessionPostLaptop)(Sub(d)
-                                                               d.txtCustName.Text = "Ben"
-                                                               d.btnOk.PerformClick()
-                                                               d.Close()
-                                                           End Sub)
+                   Ui.OnDialog(Of frmNewSessionPostLaptop)(Sub(d) Later(d, Sub()
+                                                                               d.txtCustName.Text = "Ben"
+                                                                               d.btnOk.PerformClick()
+                                                                           End Sub))
                    ClickBox(f, f.RdoNewtime, f.btn11)
                    Dim pswd As String = db.getlatestDebtorNameID("PC1")(0)
                    Assert.Equal(Color.Gray, f.btn11.BackColor)
