@@ -28,8 +28,10 @@ Public Class frmTransfer
         End If
         Dim myconn As New clsMDBConn
         ' The record is written again under the highest ID, so it is the most recent session of the
-        ' new PC.
-        If myconn.TransferRecordToHighestID(g_strtempPaswd, CombPCName.Text) AndAlso myconn.setPCNameinTemp(g_strtempPaswd, CombPCName.Text) Then
+        ' new PC. A session already used keeps its time left in duration with Addtime 0, which the
+        ' client's logon refuses; ReloginAcct moves the time left back into Addtime, as for a relogin.
+        If myconn.TransferRecordToHighestID(g_strtempPaswd, CombPCName.Text) AndAlso myconn.setPCNameinTemp(g_strtempPaswd, CombPCName.Text) _
+            AndAlso myconn.ReloginAcct(g_strtempPaswd, CombPCName.Text) Then
             MsgBox("Session transferred to " & CombPCName.Text & "!", MsgBoxStyle.Exclamation)
             Me.Close()
         Else

@@ -25,6 +25,18 @@ Public Class PrepaidTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The next modal T is driven, then closed. drive runs posted to the form's message loop, not
+    ''' inside the dialog handler: Mono's timer does not tick inside its own tick, so the message
+    ''' boxes the form shows would go unanswered there.
+    ''' </summary>
+    Private Shared Sub Drive(Of T As Form)(ByVal drive As Action(Of T))
+        Ui.OnDialog(Of T)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                              drive(f)
+                                                              f.Close()
+                                                          End Sub)))
+    End Sub
+
     ''' <summary>Runs Prepayment for box 11 with the given mode radio checked.</summary>
     Private Sub Prepay(ByVal mode As RadioButton)
         Ui.Run(Sub()
@@ -36,11 +48,10 @@ Public Class PrepaidTests
     ''' <summary>A new session on box 11 through frmNewSession; returns its password.</summary>
     Private Function NewSession() As String
         Dim pswd As String = Nothing
-        Ui.OnDialog(Of frmNewSession)(Sub(f)
-                                          pswd = f.lblPswd.Text
-                                          f.btnOk.PerformClick()
-                                          f.Close()
-                                      End Sub)
+        Drive(Of frmNewSession)(Sub(f)
+                                    pswd = f.lblPswd.Text
+                                    f.btnOk.PerformClick()
+                                End Sub)
         Prepay(f1.RdoNewtime)
         Return pswd
     End Function
@@ -58,8 +69,10 @@ Public Class PrepaidTests
     Public Sub NewSessionTurnsBoxGreenAndItsPasswordLogsOnThroughRequest1()
         Start()
         Dim pswd As String = NewSession()
-        Assert.Equal("PC01" & vbLf & "Ready for use" & vbLf & "PSWD:" & pswd, f1.btn11.Text)
-        Assert.Equal(Color.MediumSeaGreen, f1.btn11.BackColor)
+        Ui.Run(Sub()
+                   Assert.Equal("PC01" & vbLf & "Ready for use" & vbLf & "PSWD:" & pswd, f1.btn11.Text)
+                   Assert.Equal(Color.MediumSeaGreen, f1.btn11.BackColor)
+               End Sub)
         Assert.Equal(3600, New clsMDBConn().getAddtime(pswd))
         Assert.Equal("No,0", Request(pswd & ",PC02" & "01dzin"))
         Assert.Equal("Yes,3600", Request(pswd & ",PC01" & "01dzin"))
@@ -99,10 +112,10 @@ Public Class PrepaidTests
     Public Sub ExtendAddsTime()
         Start()
         Dim pswd As String = NewSession()
-        Ui.OnDialog(Of frmLoginLogoff)(Sub(f)
-                                           f.CombProductName.SelectedIndex = 0
-                                           f.cmdAdd.PerformClick()
-                                       End Sub)
+        Drive(Of frmLoginLogoff)(Sub(f)
+                                     f.CombProductName.SelectedIndex = 0
+                                     f.cmdAdd.PerformClick()
+                                 End Sub)
         Prepay(f1.RdoExtendtime)
         Assert.Equal({"Session extended!"}, Ui.Messages)
         Assert.Equal(7200, New clsMDBConn().getAddtime(pswd))
@@ -132,12 +145,13 @@ Public Class PrepaidTests
         Start(licenced:=True)
         Ui.Run(Sub() Assert.True(New clsMDBConn().updatePCNameandPosition("PC02", "12", "btn12", 1, 0, "127.0.0.1")))
         Dim pswd As String = NewSession()
+        Assert.Equal("Yes,3600", Request(pswd & ",PC01" & "01dzin"))
         Dim offered As String() = Nothing
-        Ui.OnDialog(Of frmTransfer)(Sub(f)
-                                        offered = f.CombPCName.Items.Cast(Of String)().ToArray()
-                                        f.CombPCName.SelectedItem = "PC02"
-                                        f.btnOk.PerformClick()
-                                    End Sub)
+        Drive(Of frmTransfer)(Sub(f)
+                                  offered = f.CombPCName.Items.Cast(Of String)().ToArray()
+                                  f.CombPCName.SelectedItem = "PC02"
+                                  f.btnOk.PerformClick()
+                              End Sub)
         Prepay(f1.RdoTransfer)
         Assert.Equal({"PC02"}, offered)
         Assert.Equal({"Prepaid: PC01 will be logged off before transfer. Proceed?", "Session transferred to PC02!"}, Ui.Messages)
@@ -149,11 +163,10 @@ Public Class PrepaidTests
     Public Sub TransferRefusals()
         Start(licenced:=True)
         Ui.Run(Sub() Assert.True(New clsMDBConn().updatePCNameandPosition("PC02", "12", "btn12", 1, 0, "127.0.0.1")))
-        Ui.OnDialog(Of frmTransfer)(Sub(f)
-                                        f.CombPCName.SelectedItem = "PC02"
-                                        f.btnOk.PerformClick()
-                                        f.Close()
-                                    End Sub)
+        Drive(Of frmTransfer)(Sub(f)
+                                  f.CombPCName.SelectedItem = "PC02"
+                                  f.btnOk.PerformClick()
+                              End Sub)
         Prepay(f1.RdoTransfer)
         Assert.Equal("Transfer failed!", Ui.Messages.Last())
         Dim pswd As String = NewSession()
@@ -161,10 +174,7 @@ Public Class PrepaidTests
         Prepay(f1.RdoTransfer)
         Assert.Equal(0, New clsMDBConn().CheckIFAcctISLoggedOff(pswd))
         Ui.Answer = DialogResult.Yes
-        Ui.OnDialog(Of frmTransfer)(Sub(f)
-                                        f.btnOk.PerformClick()
-                                        f.Close()
-                                    End Sub)
+        Drive(Of frmTransfer)(Sub(f) f.btnOk.PerformClick())
         Prepay(f1.RdoTransfer)
         Assert.Equal("Select the PC to transfer to!", Ui.Messages.Last())
         Assert.Equal(pswd, New clsMDBConn().getPSWDforMostRecentUser("PC01"))
