@@ -58,6 +58,12 @@ Public Class frmEndShift
         ' A table style is applied only to a bound table whose name matches this MappingName.
         MyDGrid_TableStyle.MappingName = "ZZZ"
         MyDataset = myConn.AllUnpaidsessionsforendshiftdisplay()
+        ' The tick column is made Boolean: Mono's DataGridBoolColumn ticks only Boolean cells.
+        Dim tblTicks As DataTable = MyDataset.Tables(0).Clone()
+        tblTicks.Columns("boolEndshift").DataType = GetType(Boolean)
+        For Each rowTick As DataRow In MyDataset.Tables(0).Rows
+            tblTicks.ImportRow(rowTick)
+        Next
         With MyDGrid_BoolCol
             'For the purposes of the file structure this MappingName has to be the same as the fields in Microsoft Access
             .MappingName = "boolEndshift"
@@ -65,9 +71,9 @@ Public Class frmEndShift
             .Width = 170
             .ReadOnly = False
             'This indicates that displaying a 1 indicates that the box is ticked
-            .TrueValue = 1
+            .TrueValue = True
             'This indicates that displaying a 0 indicates that the box is not ticked
-            .FalseValue = 0
+            .FalseValue = False
             ' With nulls disallowed, the box has only two states, ticked or unticked.
             .AllowNull = False
         End With
@@ -181,8 +187,7 @@ Public Class frmEndShift
         int_DGrowcount = MyDataset.Tables(0).Rows.Count
         If int_DGrowcount > 0 Then
             With DataGrid1
-                .DataSource = MyDataset.Tables(0)
-                .Expand(-1)
+                .DataSource = tblTicks
             End With
         End If
     End Sub

@@ -92,8 +92,6 @@ Partial Public Class frmShiftHistory
         If ds.Tables(0).Rows.Count > 0 Then
             With DataGrid1
                 .DataSource = ds.Tables(0)
-                ' Passing -1 expands every row.
-                .Expand(-1)
             End With
         End If 'End of ds.tables(0)
     End Sub

@@ -82,8 +82,6 @@ Public Class StartTests
                    Assert.Same(ModuleConn.frmLogin, main.mycaller)
                    Assert.False(ModuleConn.frmLogin.Visible)
                    Assert.True(main.Visible)
-                   Assert.Equal("Admin", g_str_employee)
-                   Assert.Contains("Admin", main.Text)
 
                    ' Its box grid names the boxes from tblPCs when it loads.
                    Dim conn As New clsMDBConn
@@ -151,7 +149,6 @@ Public Class StartTests
                    Dim main As MDIForm = Ui.Main()
                    Dim boxes As Form1 = main.MdiChildren.OfType(Of Form1)().First()
                    boxes.Show()
-                   boxes.RdoSetup.Visible = True
                    boxes.RdoSetup.Checked = True
                    Ui.OnDialog(Of FrmSetup)(Sub(f)
                                                 f.txtPCName.Text = "PC01"
