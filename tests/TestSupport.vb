@@ -105,13 +105,15 @@ Public Module Ui
     End Sub
 
     ''' <summary>
-    ''' The one main window of the test run (its constructor takes the port and a named mutex).
+    ''' The one main window of the test run, opened by logging in as Admin (its constructor takes the
+    ''' port and a named mutex).
     ''' </summary>
     Public Function Main() As MDIForm
         If theMain Is Nothing Then
-            theMain = New MDIForm
-            theMain.mycaller = ModuleConn.frmLogin
-            theMain.Show()
+            ModuleConn.frmLogin.Show()
+            ModuleConn.frmLogin.txtUsername.Text = "Admin" : ModuleConn.frmLogin.txtPassword.Text = "admin"
+            ModuleConn.frmLogin.btnLogin.PerformClick()
+            theMain = Application.OpenForms.OfType(Of MDIForm)().Single()
         End If
         Return theMain
     End Function
