@@ -29,6 +29,7 @@ Public Class FrmOtherProducts
         Dim names() As String = {"ProductName", "Price", "Quantity", "Discount", "Amount", "Comment", "ID"}
         Dim headers() As String = {"Product name", "Price", "QTY", "Disc", "Amount", "Reason for discount", "ID"}
         Dim widths() As Integer = {169, 70, 50, 70, 80, 160, 0}
+        Dim formats() As String = {"", "#0.00", "", "#0.00", "#0.00", "", ""}
         Dim x As Integer
         Dim dblSum As Double = 0
         ' The column order fixes the indexes read below: 6 is the line's ID.
@@ -38,6 +39,7 @@ Public Class FrmOtherProducts
             col.MappingName = names(x)
             col.HeaderText = headers(x)
             col.Width = widths(x)
+            col.Format = formats(x)
             col.NullText = ""
             TS.GridColumnStyles.Add(col)
         Next
