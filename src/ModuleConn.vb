@@ -81,8 +81,8 @@ Module ModuleConn
 
         ' Each string converts implicitly to Double using the current culture, and text that is
         ' not numeric throws. The array needs at least five entries.
-        dbl_firstMin = pricestructureA(1)
-        dbl_firstCost = pricestructureA(0)
+        dbl_firstMin = pricestructureA(0)
+        dbl_firstCost = pricestructureA(1)
 
         dbldiscountSec = pricestructureA(2)
 
