@@ -1,5 +1,10 @@
-' Bare form: only the members its callers call, so that the program compiles. Written for real under its own issue.
 Public Class frmNameofThisComputer
-    Inherits System.Windows.Forms.Form
 
+    Private Sub frmNameofThisComputer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lblComputerName.Text = SystemInformation.ComputerName
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Me.Close()
+    End Sub
 End Class
