@@ -1,8 +1,12 @@
 ' Stand-in for WMI (System.Management), which Mono does not implement: a ManagementObjectSearcher
-' that answers the WQL queries ClsGeneral makes, from this machine. Win32_DiskDrive gives the disk
-' serial number read from /etc/machine-id. Win32_Printer lists the printers that have a folder
-' under "printers" beside the exe (one folder a printer, named as the printer); Pause and Resume
-' keep the printer's state as a file "paused" in its folder.
+' that answers the WQL queries ClsGeneral and FrmPrintControl make, from this machine.
+' Win32_DiskDrive gives the disk serial number read from /etc/machine-id. Win32_Printer lists the
+' printers that have a folder under "printers" beside the exe (one folder a printer, named as the
+' printer); Pause and Resume keep the printer's state as a file "paused" in its folder.
+' Win32_PrintJob lists the print queue: a user of this machine queues a job for a printer by
+' writing a file "<job id>.job" in the printer's folder, holding three lines: the page count, the
+' document name and the owner. A job gives Name ("printer, job id"), JobId, Document, Owner and
+' TotalPages. Delete removes the job; Resume on a job prints it, which takes it off the queue.
 Imports System.IO
 
 Namespace Global.System.Management
@@ -44,6 +48,13 @@ Namespace Global.System.Management
         Public Function InvokeMethod(ByVal methodName As String, ByVal args As Object()) As Object
             Return Wmi.Invoke(Me, methodName)
         End Function
+
+        Public Sub Delete()
+            File.Delete(JobFile)
+        End Sub
+
+        ' The file of a Win32_PrintJob.
+        Friend JobFile As String
     End Class
 
     ''' <summary>
@@ -70,11 +81,31 @@ Namespace Global.System.Management
                             list.Add(printer)
                         Next
                     End If
+                Case "win32_printjob"
+                    If Directory.Exists(PrintersFolder()) Then
+                        For Each folder As String In Directory.GetDirectories(PrintersFolder())
+                            For Each jobFile As String In Directory.GetFiles(folder, "*.job")
+                                Dim lines() As String = File.ReadAllLines(jobFile)
+                                Dim job As New ManagementObject With {.ClassName = className, .JobFile = jobFile}
+                                job.Properties("JobId") = Path.GetFileNameWithoutExtension(jobFile)
+                                job.Properties("Name") = Path.GetFileName(folder) & ", " & Path.GetFileNameWithoutExtension(jobFile)
+                                job.Properties("TotalPages") = CInt(Val(If(lines.Length > 0, lines(0), "")))
+                                job.Properties("Document") = If(lines.Length > 1, lines(1), "")
+                                job.Properties("Owner") = If(lines.Length > 2, lines(2), "")
+                                list.Add(job)
+                            Next
+                        Next
+                    End If
             End Select
             Return list
         End Function
 
         Friend Function Invoke(ByVal obj As ManagementObject, ByVal methodName As String) As Object
+            If obj.JobFile IsNot Nothing Then
+                ' The printed job leaves the queue.
+                If methodName.ToLowerInvariant() = "resume" Then File.Delete(obj.JobFile)
+                Return 0
+            End If
             Dim folder As String = Path.Combine(PrintersFolder(), CStr(obj("Name")))
             Select Case methodName.ToLowerInvariant()
                 Case "pause"
