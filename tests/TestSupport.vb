@@ -102,6 +102,9 @@ Public Module Ui
         g_str_employee = "Admin"
         Dim conn As New clsMDBConn
         int_ShiftID = conn.getHighestShiftNo()
+        ' The seeded price structure, option A, as Form1_Load reads it.
+        str_Pricestructuretype = conn.getPriceStructureType()
+        SetOptionAVariables()
     End Sub
 
     ''' <summary>
