@@ -622,7 +622,7 @@ Partial Public Class clsMDBConn
         Dim Ds1 As DataSet
         Dim DataTable1 As New DataTable
         Try
-            Dim SQlString As String = "Select Logontime,'Contract' as ttype, PCName, format(Fix((balancesec-val(Employee)) / 3600),'00') & ':' & format(Fix(((balancesec-val(Employee)) - Fix((balancesec-val(Employee)) / 3600) * 3600)/60),'00') & ':' &  format((balancesec-val(Employee)) - Fix((balancesec-val(Employee)) / 3600)*3600 -Fix(((balancesec-val(Employee)) - Fix((balancesec-val(Employee)) / 3600) * 3600)/60)*60,'00') as timeHMS,balancesec-val(Employee)  as timeMIN from tblContractPCUse union Select Paymenttime as Logontime,'PayafterPCUse' as ttype, ProductName as PCName, qnty as timeHMS,format(val(Mid(qnty, Len(qnty) - 1, 2))/60,'#0.0')+ val(Mid(qnty, Len(qnty) - 4, 2)) + Val(qnty)*60 as timeMIN from tblSales order by Logontime"
+            Dim SQlString As String = "Select Logontime,'Contract' as ttype, PCName, format(Fix((balancesec-val(Employee)) / 3600),'00') & ':' & format(Fix(((balancesec-val(Employee)) - Fix((balancesec-val(Employee)) / 3600) * 3600)/60),'00') & ':' &  format((balancesec-val(Employee)) - Fix((balancesec-val(Employee)) / 3600)*3600 -Fix(((balancesec-val(Employee)) - Fix((balancesec-val(Employee)) / 3600) * 3600)/60)*60,'00') as timeHMS,balancesec-val(Employee)  as timeMIN from tblContractPCUse union Select Paymenttime as Logontime,'PayafterPCUse' as ttype, ProductName as PCName, qnty as timeHMS,format(val(Mid(qnty, Len(qnty) - 1, 2))/60,'#0.0')+ val(Mid(qnty, Len(qnty) - 4, 2)) + Val(qnty)*60 as timeMIN from tblSales where ProductCatgry = 'PayAfterPCUse' order by Logontime"
             MyOleDbConnection1.Open()
             DataAdapt1 = New OleDb.OleDbDataAdapter(SQlString, MyOleDbConnection1)
 

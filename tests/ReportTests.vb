@@ -46,7 +46,7 @@ Public Class ReportTests
                                                 For Each int_Shift As Integer In {1, 2, 3}
                                                     f.nudShift.Value = int_Shift
                                                     f.btnShow.PerformClick()
-                                                    seen.Add(f.lblPeriod.Text Like "From * to *" & "|" & Shown(f.DataGrid1, "ProductCatgry", "Amount", f.lblTotal))
+                                                    seen.Add((f.lblPeriod.Text Like "From * to *") & "|" & Shown(f.DataGrid1, "ProductCatgry", "Amount", f.lblTotal))
                                                 Next
                                             Finally
                                                 f.Close()
@@ -157,24 +157,21 @@ Public Class ReportTests
     Public Sub InvoiceShowsASaleWithCompanyAndTax()
         Dim seen As New List(Of String)
         Ui.Reset(True)
-        Ui.OnDialog(Of frmInvoice)(Sub(f)
-                                       Try
-                                           seen.Add(f.lblCompany.Text.Split(vbCrLf)(0) & "|" & f.lblHeader.Text & "|" & f.lblFooter.Text)
-                                           f.nudInvoice.Value = 1
-                                           f.btnShow.PerformClick()
-                                           seen.Add(Shown(f.DataGrid1, "ProductName", "Amount", f.lblTotal))
-                                           f.nudInvoice.Value = 99
-                                           f.btnShow.PerformClick()
-                                       Finally
-                                           f.Close()
-                                       End Try
-                                   End Sub)
+        ' MDIForm hides its Invoice menu item; the window is opened as MenuItem6_Click opens it.
         Ui.Run(Sub()
                    Dim conn As New clsMDBConn
                    conn.EditCompanyDetails("Evda Cafe", "R1", "011", "012", "e@x.za", "x.za", "PO Box 1", "1 Main Rd", "V9", "Admin")
                    conn.SaveTaxInvoiceSettings("Thank you", "Tax invoice", "Goods sold", "Bye", 15, "")
                    MakeSales()
-                   Ui.Main().MenuItem6.PerformClick()
+                   Dim f As New frmInvoice
+                   f.Show()
+                   seen.Add(f.lblCompany.Text.Split(vbCr)(0) & "|" & f.lblHeader.Text & "|" & f.lblFooter.Text)
+                   f.nudInvoice.Value = 1
+                   f.btnShow.PerformClick()
+                   seen.Add(Shown(f.DataGrid1, "ProductName", "Amount", f.lblTotal))
+                   f.nudInvoice.Value = 99
+                   f.btnShow.PerformClick()
+                   f.Close()
                End Sub)
         Assert.Equal({"Evda Cafe|Thank you" & vbCrLf & "Tax invoice|Goods sold" & vbCrLf & "Bye",
                       "Coke=5.00,PC1=10.00|Total: R15.00" & vbCrLf & "Includes VAT at 15%: R1.96"}, seen)
