@@ -23,7 +23,7 @@ Public Class frmSalesDetailed2
         ShowShift()
     End Sub
 
-    Public Sub ShowShift()
+    Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
         Dim dsDetailed As New DataSetSalesDetailed2
         Dim str_Shift As String = CStr(nudShift.Value)

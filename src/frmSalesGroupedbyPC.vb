@@ -17,7 +17,7 @@ Public Class frmSalesGroupedbyPC
         ShowShift()
     End Sub
 
-    Public Sub ShowShift()
+    Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
         Dim str_Shift As String = CStr(nudShift.Value)
         Dim dt As DataTable = objdbconn.getDsSalesofShift(str_Shift).Tables(0)

@@ -17,7 +17,7 @@ Public Class frmSalesSummary
         ShowShift()
     End Sub
 
-    Public Sub ShowShift()
+    Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
         Dim str_Shift As String = CStr(nudShift.Value)
         Dim sums As DataTable = SumByKey(objdbconn.getDsSalesofShift(str_Shift).Tables(0), "Summary", "ProductCatgry", "Discount", "Amount")

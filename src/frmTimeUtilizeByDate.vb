@@ -16,7 +16,7 @@ Public Class frmTimeUtilizeByDate
         ShowPCUse()
     End Sub
 
-    Public Sub ShowPCUse()
+    Private Sub ShowPCUse()
         Dim dt As DataTable = PCUseBetween(dtpFrom.Value, dtpTo.Value)
 
         DataGrid1.DataSource = dt

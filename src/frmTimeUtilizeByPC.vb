@@ -13,7 +13,7 @@ Public Class frmTimeUtilizeByPC
         ShowPCUse()
     End Sub
 
-    Public Sub ShowPCUse()
+    Private Sub ShowPCUse()
         Dim sums As DataTable = SumByKey(PCUseBetween(dtpFrom.Value, dtpTo.Value), "PCs", "PCName", "timeMIN")
 
         DataGrid1.DataSource = sums
