@@ -92,6 +92,15 @@ Public Module Ui
     ''' answered messages or waiting dialog handlers.
     ''' </summary>
     Public Sub Reset(Optional ByVal licenced As Boolean = False)
+        ' Dialogs closed by earlier tests are disposed now: Mono's finalizer of an undisposed
+        ' dialog fails at exit.
+        Dim disposeDialogs As Action = Sub()
+                                           For Each f As Form In seen
+                                               If Not f.IsDisposed AndAlso Not f.Visible Then f.Dispose()
+                                           Next
+                                           seen.Clear()
+                                       End Sub
+        If Thread.CurrentThread Is uiThread Then disposeDialogs() Else Run(disposeDialogs)
         File.Delete(Path.Combine(Application.StartupPath, "database.mdb"))
         Messages.Clear()
         SyncLock handlers
