@@ -228,7 +228,7 @@ Partial Public Class clsMDBConn
         Try
             ' Minutes are rounded to one decimal, so 150 seconds gives 2.5. Returns "-1" when no
             ' payment row exists or the query fails.
-            Dim strsqlgetContractPCuseBalance As String = "Select top 1 Round(Secondsbalance/60,1) as [balanceMin] from tblContractPayments where ContractID = ? order by  ID"
+            Dim strsqlgetContractPCuseBalance As String = "Select top 1 Round(Secondsbalance/60,1) as [balanceMin] from tblContractPayments where ContractID = ? order by  -ID"
             MyOleDbConnection1.Open()
             myDataApter1 = New OleDbDataAdapter(strsqlgetContractPCuseBalance, MyOleDbConnection1)
 

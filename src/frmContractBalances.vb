@@ -38,7 +38,14 @@ Public Class frmContractBalances
 
     Public Sub populateGrid()
         Dim objdbconn As New clsMDBConn
-        DataGrid1.DataSource = objdbconn.getDSContractNames.Tables(0)
+        Dim dt As DataTable = objdbconn.getDSContractNames.Tables(0)
+        ' Bound only with rows, as in frmShiftHistory: Mono's DataGrid fails when an empty bound grid
+        ' gets the focus.
+        If dt.Rows.Count > 0 Then
+            DataGrid1.DataSource = dt
+        Else
+            DataGrid1.DataSource = Nothing
+        End If
     End Sub
 
     ''' <summary>

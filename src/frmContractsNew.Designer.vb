@@ -111,7 +111,7 @@ Partial Class frmContractsNew
         Me.DataGrid1.Name = "DataGrid1"
         Me.DataGrid1.ReadOnly = True
         Me.DataGrid1.Size = New System.Drawing.Size(872, 180)
-        Me.DataGrid1.TabIndex = 0
+        Me.DataGrid1.TabIndex = 25
         '
         'Label1..Label8 and the contract's fields
         '

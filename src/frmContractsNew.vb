@@ -85,11 +85,22 @@ Public Class frmContractsNew
         Dim objdbconn As New clsMDBConn
         Dim ds As DataSet = objdbconn.getDSContractNames
         Dim i As Integer
-        DataGrid1.DataSource = ds.Tables(0)
+        bindGrid(DataGrid1, ds.Tables(0))
         For i = 0 To ds.Tables(0).Rows.Count - 1
             If UCase(DataGrid1.Item(i, 0)) = UCase(strUsername) Then DataGrid1.CurrentCell = New DataGridCell(i, 0)
         Next
         showContract()
+    End Sub
+
+    ''' <summary>
+    ''' Binds a table with rows only: Mono's DataGrid fails when an empty bound grid gets the focus.
+    ''' </summary>
+    Private Sub bindGrid(ByVal grid As DataGrid, ByVal dt As DataTable)
+        If dt.Rows.Count > 0 Then
+            grid.DataSource = dt
+        Else
+            grid.DataSource = Nothing
+        End If
     End Sub
 
     Private Sub DataGrid1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.CurrentCellChanged
@@ -103,7 +114,7 @@ Public Class frmContractsNew
         Dim objdbconn As New clsMDBConn
         Dim objgeneral As New ClsGeneral
         Dim str_balance As String
-        If CType(DataGrid1.DataSource, DataTable).Rows.Count = 0 Then
+        If DataGrid1.DataSource Is Nothing Then
             str_ContractID = ""
             DataGrid2.DataSource = Nothing
             DataGrid3.DataSource = Nothing
@@ -126,8 +137,8 @@ Public Class frmContractsNew
         txtPassword.Text = DataGrid1.Item(intRow, 11) & ""
         str_ContractID = DataGrid1.Item(intRow, 13)
 
-        DataGrid2.DataSource = objdbconn.getDSPurchaseHistory(str_ContractID).Tables(0)
-        DataGrid3.DataSource = objdbconn.getDSPCUseHistory(str_ContractID).Tables(0)
+        bindGrid(DataGrid2, objdbconn.getDSPurchaseHistory(str_ContractID).Tables(0))
+        bindGrid(DataGrid3, objdbconn.getDSPCUseHistory(str_ContractID).Tables(0))
         lblTimeBalance.Text = "Time balance: " & objgeneral.hhmmssConverter(objdbconn.getSecondsBalanceContract(CInt(str_ContractID)))
         lblMBBalance.Text = "MB balance: " & Format(objdbconn.getMBBalanceContract(CInt(str_ContractID)) / 1000000, "#0.0") & " MB"
         str_balance = objdbconn.getContractPCuseBalance(str_ContractID)

@@ -13,34 +13,46 @@ Public Class ContractTests
     End Function
 
     ''' <summary>
-    ''' A fresh database with an open shift and one contract package of 10 hours and 100 MB for 50.
+    ''' A fresh database, a shift started through the main window's Start new shift (which shows
+    ''' Form1), and one contract package of 10 hours and 100 MB for 50.
     ''' </summary>
     Private Shared Sub Fresh()
         Ui.Reset(True)
         Ui.Run(Sub()
-                   Ui.Main()
-                   Dim conn As New clsMDBConn
-                   conn.StartNewShift(Now, g_str_employee)
-                   int_ShiftID = conn.getHighestShiftNo
-                   conn.AddnewContracttimeandcost("10 hours", "36000", "1", "50", "Contract", "Admin", int_ShiftID, "100")
+                   Ui.Main().MenuItem13.PerformClick()
+                   Call (New clsMDBConn).AddnewContracttimeandcost("10 hours", "36000", "1", "50", "Contract", "Admin", int_ShiftID, "100000000")
                End Sub)
+        Ui.Messages.Clear()
     End Sub
 
     ''' <summary>
-    ''' Opens the contracts window through Form1's Contracts button, runs work on it and closes it.
+    ''' Opens a window through open and runs work on it once it shows, outside the dialog-answering
+    ''' timer so that the message boxes work raises are answered too; then closes and disposes it.
+    ''' </summary>
+    Private Shared Sub Dialog(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
+        Dim failure As Exception = Nothing, shown As T = Nothing
+        Ui.OnDialog(Of T)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                      shown = f
+                                                                      Try
+                                                                          work(f)
+                                                                      Catch ex As Exception
+                                                                          failure = ex
+                                                                      End Try
+                                                                      f.Close()
+                                                                  End Sub)))
+        Ui.Run(Sub()
+                   open()
+                   ' ShowDialog leaves the closed window undisposed; its finalizer fails under Mono.
+                   If shown IsNot Nothing Then shown.Dispose()
+               End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>
+    ''' The contracts window, opened by Form1's Contracts button.
     ''' </summary>
     Private Shared Sub Contracts(ByVal work As Action(Of frmContractsNew))
-        Dim failure As Exception = Nothing
-        Ui.OnDialog(Of frmContractsNew)(Sub(f)
-                                             Try
-                                                 work(f)
-                                             Catch ex As Exception
-                                                 failure = ex
-                                             End Try
-                                             f.Close()
-                                         End Sub)
-        Ui.Run(Sub() Boxes().btnContracts.PerformClick())
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Dialog(Of frmContractsNew)(Sub() Boxes().btnContracts.PerformClick(), work)
     End Sub
 
     Private Shared Sub Add(ByVal f As frmContractsNew, ByVal strUsername As String, ByVal strPassword As String)
@@ -119,7 +131,7 @@ Public Class ContractTests
 
     <Fact>
     Public Sub SellAddsThePackageAndBooksTheSaleInTheShift()
-        Dim strTime As String = "", strMB As String = "", intPurchases As Integer
+        Dim strTime As String = "", strMB As String = "", strLast As String = "", intPurchases As Integer
         Fresh()
         Contracts(Sub(f)
                       Add(f, "ann", "pw1")
@@ -127,10 +139,12 @@ Public Class ContractTests
                       f.btnSell.PerformClick()
                       strTime = f.lblTimeBalance.Text
                       strMB = f.lblMBBalance.Text
+                      strLast = f.lblPurchaseBalance.Text
                       intPurchases = CType(f.DataGrid2.DataSource, DataTable).Rows.Count
                   End Sub)
         Assert.Equal("Time balance: 20:00:00", strTime)
         Assert.Equal("MB balance: 200.0 MB", strMB)
+        Assert.Equal("Minutes balance after the last purchase: 1200", strLast)
         Assert.Equal(2, intPurchases)
         Dim conn As New clsMDBConn
         Assert.NotEqual("", conn.getTopDatefromtblSales(int_ShiftID))
@@ -182,17 +196,16 @@ Public Class ContractTests
                       f.btnSell.PerformClick()
                       Add(f, "bob", "pw2")
                   End Sub)
-        Ui.OnDialog(Of frmContractBalances)(Sub(f)
-                                                 For i As Integer = 0 To 1
-                                                     before.Add(f.DataGrid1.Item(i, 0) & " " & f.DataGrid1.Item(i, 5) & " " & f.DataGrid1.Item(i, 6))
-                                                 Next
-                                                 f.btnResetAll.PerformClick()
-                                                 For i As Integer = 0 To 1
-                                                     after.Add(f.DataGrid1.Item(i, 0) & " " & f.DataGrid1.Item(i, 1) & " " & f.DataGrid1.Item(i, 5) & " " & f.DataGrid1.Item(i, 6))
-                                                 Next
-                                                 f.Close()
-                                             End Sub)
-        Ui.Run(Sub() Ui.Main().MenuItem28.PerformClick())
+        Dialog(Of frmContractBalances)(Sub() Ui.Main().MenuItem28.PerformClick(),
+                                        Sub(f)
+                                            For i As Integer = 0 To 1
+                                                before.Add(f.DataGrid1.Item(i, 0) & " " & f.DataGrid1.Item(i, 5) & " " & f.DataGrid1.Item(i, 6))
+                                            Next
+                                            f.btnResetAll.PerformClick()
+                                            For i As Integer = 0 To 1
+                                                after.Add(f.DataGrid1.Item(i, 0) & " " & f.DataGrid1.Item(i, 1) & " " & f.DataGrid1.Item(i, 5) & " " & f.DataGrid1.Item(i, 6))
+                                            Next
+                                        End Sub)
         Assert.Equal({"ann 10:00:00 100.0", "bob 00:00:00 0.0"}, before)
         Assert.Equal({"ann ann 00:00:00 0.0", "bob bob 00:00:00 0.0"}, after)
     End Sub
