@@ -92,6 +92,15 @@ Public Module Ui
     ''' answered messages or waiting dialog handlers.
     ''' </summary>
     Public Sub Reset(Optional ByVal licenced As Boolean = False)
+        ' Dialogs closed by earlier tests are disposed now: Mono's finalizer of an undisposed
+        ' dialog fails at exit.
+        Dim disposeDialogs As Action = Sub()
+                                           For Each f As Form In seen
+                                               If Not f.IsDisposed AndAlso Not f.Visible Then f.Dispose()
+                                           Next
+                                           seen.Clear()
+                                       End Sub
+        If Thread.CurrentThread Is uiThread Then disposeDialogs() Else Run(disposeDialogs)
         File.Delete(Path.Combine(Application.StartupPath, "database.mdb"))
         Messages.Clear()
         SyncLock handlers
@@ -102,16 +111,21 @@ Public Module Ui
         g_str_employee = "Admin"
         Dim conn As New clsMDBConn
         int_ShiftID = conn.getHighestShiftNo()
+        ' The seeded price structure, option A, as Form1_Load reads it.
+        str_Pricestructuretype = conn.getPriceStructureType()
+        SetOptionAVariables()
     End Sub
 
     ''' <summary>
-    ''' The one main window of the test run (its constructor takes the port and a named mutex).
+    ''' The one main window of the test run, opened by logging in as Admin (its constructor takes the
+    ''' port and a named mutex).
     ''' </summary>
     Public Function Main() As MDIForm
         If theMain Is Nothing Then
-            theMain = New MDIForm
-            theMain.mycaller = ModuleConn.frmLogin
-            theMain.Show()
+            ModuleConn.frmLogin.Show()
+            ModuleConn.frmLogin.txtUsername.Text = "Admin" : ModuleConn.frmLogin.txtPassword.Text = "admin"
+            ModuleConn.frmLogin.btnLogin.PerformClick()
+            theMain = Application.OpenForms.OfType(Of MDIForm)().Single()
         End If
         Return theMain
     End Function
