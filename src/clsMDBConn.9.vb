@@ -232,7 +232,7 @@ Partial Public Class clsMDBConn
             ' Seconds are split with Access aliases reused in the same select. For example, 3725
             ' becomes 1 h, 2 min, 5 s, shown as "01:02:05". Ordering by -id lists the newest
             ' sessions first.
-            QUERY = "Select 1 as boolEndshift,PCName,PPassword, timeusedup as newtime,Fix(newtime / 3600) as hhours, Fix((newtime - hhours * 3600) / 60) as mminutes, newtime - hhours * 3600 - mminutes * 60 as sseconds, format(hhours,'00') & ':' & format(mminutes,'00') & ':' & format(sseconds,'00') as [TimeUsed], AcctCreationTime, customername, employee, ID from tblTempDebtors order by -id"
+            QUERY = "Select 1 as boolEndshift,PCName,PPassword, timeusedup as newtime,Fix(newtime / 3600) as hhours, Fix((newtime - hhours * 3600) / 60) as mminutes, newtime - hhours * 3600 - mminutes * 60 as sseconds, format(hhours,'00') & ':' & format(mminutes,'00') & ':' & format(sseconds,'00') as [TimeUsed], format(CCost,'#0.00') as CCCost, format(MMegabytes/1000000,'#0.0') as MMMegabytes, AcctCreationTime, customername, employee, ID from tblTempDebtors order by -id"
             MyOleDbConnection1.Open()
 
             da1 = New OleDbDataAdapter(QUERY, MyOleDbConnection1)

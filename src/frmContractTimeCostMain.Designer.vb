@@ -23,6 +23,8 @@ Partial Class frmContractTimeCostMain
     Friend WithEvents txtCost As System.Windows.Forms.TextBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents txtMB As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cboCategory As System.Windows.Forms.ComboBox
     Friend WithEvents btnAdd As System.Windows.Forms.Button
     Friend WithEvents btnEdit As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
@@ -43,6 +45,8 @@ Partial Class frmContractTimeCostMain
         Me.txtCost = New System.Windows.Forms.TextBox
         Me.Label4 = New System.Windows.Forms.Label
         Me.txtMB = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.cboCategory = New System.Windows.Forms.ComboBox
         Me.btnAdd = New System.Windows.Forms.Button
         Me.btnEdit = New System.Windows.Forms.Button
         Me.btnDelete = New System.Windows.Forms.Button
@@ -56,7 +60,7 @@ Partial Class frmContractTimeCostMain
         Me.DataGrid1.BackgroundColor = System.Drawing.Color.Gainsboro
         Me.DataGrid1.CaptionBackColor = System.Drawing.SystemColors.ActiveBorder
         Me.DataGrid1.CaptionForeColor = System.Drawing.Color.Chocolate
-        Me.DataGrid1.CaptionText = "Select a contract package to edit or delete"
+        Me.DataGrid1.CaptionText = "Select a product to edit or delete"
         Me.DataGrid1.DataMember = ""
         Me.DataGrid1.HeaderForeColor = System.Drawing.SystemColors.ControlText
         Me.DataGrid1.Location = New System.Drawing.Point(16, 16)
@@ -121,6 +125,22 @@ Partial Class frmContractTimeCostMain
         Me.txtMB.Size = New System.Drawing.Size(80, 20)
         Me.txtMB.TabIndex = 4
         '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(216, 258)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(64, 16)
+        Me.Label5.Text = "Category:"
+        '
+        'cboCategory
+        '
+        Me.cboCategory.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboCategory.Items.AddRange(New Object() {"Prepaid", "Contract"})
+        Me.cboCategory.Location = New System.Drawing.Point(280, 254)
+        Me.cboCategory.Name = "cboCategory"
+        Me.cboCategory.Size = New System.Drawing.Size(100, 21)
+        Me.cboCategory.TabIndex = 5
+        '
         'btnAdd
         '
         Me.btnAdd.Location = New System.Drawing.Point(16, 342)
@@ -159,7 +179,7 @@ Partial Class frmContractTimeCostMain
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.CancelButton = Me.btnClose
         Me.ClientSize = New System.Drawing.Size(472, 390)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.DataGrid1, Me.Label1, Me.Label2, Me.Label3, Me.txtProductName, Me.txtMinutes, Me.txtCost, Me.Label4, Me.txtMB, Me.btnAdd, Me.btnEdit, Me.btnDelete, Me.btnClose})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.DataGrid1, Me.Label1, Me.Label2, Me.Label3, Me.txtProductName, Me.txtMinutes, Me.txtCost, Me.Label4, Me.txtMB, Me.Label5, Me.cboCategory, Me.btnAdd, Me.btnEdit, Me.btnDelete, Me.btnClose})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False

@@ -1,19 +1,21 @@
 Public Class frmContractTimeCostMain
 
-    ' The listed contract packages. The grid cannot be sorted, so a grid row number is a row of
-    ' this table.
+    ' The listed prepaid and contract products. The grid cannot be sorted, so a grid row number is
+    ' a row of this table.
     Private dtPackages As DataTable
     ' ID of the package shown in the fields; "" when the list is empty.
     Private str_ID As String = ""
 
     Private Sub frmContractTimeCostMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' A new row is a contract package unless the operator chooses Prepaid.
+        cboCategory.SelectedItem = "Contract"
         populateGrid()
     End Sub
 
     ''' <summary>
-    ''' Reloads the list and shows its current row in the fields. tblTimeandCost also holds the
-    ''' prepaid products; only the rows of category "Contract" (those sold to contract customers)
-    ''' are listed.
+    ''' Reloads the list and shows its current row in the fields. tblTimeandCost holds both the
+    ''' prepaid products (category "Prepaid", sold on a box) and the contract packages (category
+    ''' "Contract", sold to contract customers).
     ''' </summary>
     Sub populateGrid()
         Dim objdbconn As New clsMDBConn
@@ -21,13 +23,14 @@ Public Class frmContractTimeCostMain
         Dim tsc2 As New DataGridTextBoxColumn
         Dim tsc3 As New DataGridTextBoxColumn
         Dim tsc4 As New DataGridTextBoxColumn
+        Dim tsc5 As New DataGridTextBoxColumn
         Dim ts As New DataGridTableStyle
         ts.MappingName = "XXX"
 
         With tsc1
             .MappingName = "Productname"
             .HeaderText = "Product name"
-            .Width = 170
+            .Width = 110
             .NullText = ""
         End With
         With tsc2
@@ -49,20 +52,23 @@ Public Class frmContractTimeCostMain
             .Width = 90
             .NullText = ""
         End With
+        With tsc5
+            .MappingName = "ProductCategory"
+            .HeaderText = "Category"
+            .Width = 60
+            .NullText = ""
+        End With
         With ts.GridColumnStyles
             .Add(tsc1)
             .Add(tsc2)
             .Add(tsc3)
             .Add(tsc4)
+            .Add(tsc5)
         End With
         Me.DataGrid1.TableStyles.Clear()
         Me.DataGrid1.TableStyles.Add(ts)
 
         dtPackages = objdbconn.getDSContracttimeandCost.Tables(0)
-        For Each row As DataRow In dtPackages.Select()
-            If UCase(row.Item("ProductCategory") & "") <> "CONTRACT" Then row.Delete()
-        Next
-        dtPackages.AcceptChanges()
         Me.DataGrid1.DataSource = dtPackages
         ' Mono's DataGrid fails when a list without rows gets the focus, so an empty list is disabled.
         Me.DataGrid1.Enabled = (dtPackages.Rows.Count > 0)
@@ -85,6 +91,7 @@ Public Class frmContractTimeCostMain
             txtMinutes.Text = Val(.Item("ttime") & "") / 60
             txtCost.Text = .Item("Cost") & ""
             txtMB.Text = .Item("bbbytes") & ""
+            cboCategory.SelectedItem = .Item("ProductCategory") & ""
         End With
     End Sub
 
@@ -123,7 +130,7 @@ Public Class frmContractTimeCostMain
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         If Not fieldsOK() Then Exit Sub
         Dim objdbconn As New clsMDBConn
-        objdbconn.AddnewContracttimeandcost(Trim(txtProductName.Text), CStr(Val(txtMinutes.Text) * 60), "-1", txtCost.Text, "Contract", g_str_employee, int_ShiftID, CStr(Val(txtMB.Text) * 1000000))
+        objdbconn.AddnewContracttimeandcost(Trim(txtProductName.Text), CStr(Val(txtMinutes.Text) * 60), "-1", txtCost.Text, cboCategory.Text, g_str_employee, int_ShiftID, CStr(Val(txtMB.Text) * 1000000))
         populateGrid()
     End Sub
 

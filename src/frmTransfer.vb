@@ -32,6 +32,10 @@ Public Class frmTransfer
         ' client's logon refuses; ReloginAcct moves the time left back into Addtime, as for a relogin.
         If myconn.TransferRecordToHighestID(g_strtempPaswd, CombPCName.Text) AndAlso myconn.setPCNameinTemp(g_strtempPaswd, CombPCName.Text) _
             AndAlso myconn.ReloginAcct(g_strtempPaswd, CombPCName.Text) Then
+            ' Both boxes are redrawn, as frmtransferPost does: this PC is free, the new one ready.
+            btn.Text = lblPCName.Text
+            btn.BackColor = Color.Black
+            CType(btn.FindForm, Form1).WriteonboxLaptop(CInt(myconn.getCmndBox(CombPCName.Text).Substring(3)), CombPCName.Text & vbLf & "Ready for use" & vbLf & "PSWD:" & g_strtempPaswd, Color.MediumSeaGreen)
             MsgBox("Session transferred to " & CombPCName.Text & "!", MsgBoxStyle.Exclamation)
             Me.Close()
         Else

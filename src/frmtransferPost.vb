@@ -14,12 +14,23 @@ Public Class frmtransferPost
         Dim tblFreePCs As DataTable = objdb.getPCs
         Dim x As Integer
         lblPCName.Text = strPCName
-        ' "-1" when the PC has no session.
-        lblPswd.Text = objdb.getlatestDebtorNameID(strPCName)(0)
+        ' The PC's account that is not logged off, "-1" when it has none: a newer account may be
+        ' logged off and waiting for payment.
+        lblPswd.Text = "-1"
+        For Each r As DataRow In objdb.getTblDebtorDetails(strPCName).Tables(0).Rows
+            If objdb.CheckIFAcctISLoggedOffDebtor(r.Item("PPassword")) = 0 Then lblPswd.Text = r.Item("PPassword") : Exit For
+        Next
+        ' Laptop boxes are not offered.
         For x = 0 To tblFreePCs.Rows.Count - 1
-            If UCase(tblFreePCs.Rows(x).Item(0)) <> UCase(strPCName) Then cboPCName.Items.Add(tblFreePCs.Rows(x).Item(0))
+            If UCase(tblFreePCs.Rows(x).Item(0)) <> UCase(strPCName) AndAlso Not isLaptop(tblFreePCs.Rows(x).Item(0)) Then cboPCName.Items.Add(tblFreePCs.Rows(x).Item(0))
         Next
     End Sub
+
+    ''' <summary>Whether the named PC's box is used as a laptop box.</summary>
+    Private Function isLaptop(ByVal str_PCName As String) As Boolean
+        Dim objdb As New clsMDBConn
+        Return objdb.checkifboxisaLaptop(objdb.getCmndBox(str_PCName).Substring(3))
+    End Function
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Dim objdb As New clsMDBConn
@@ -31,6 +42,9 @@ Public Class frmtransferPost
             cboPCName.Focus()
         ElseIf objdb.CheckIFPCISBusyinTblPCs(strTarget) = -1 Then
             MsgBox(strTarget & " is not a named PC!", MsgBoxStyle.Critical)
+            cboPCName.Focus()
+        ElseIf isLaptop(strTarget) Then
+            MsgBox("Cannot transfer to a laptop!", MsgBoxStyle.Critical)
             cboPCName.Focus()
         ElseIf objdb.CheckIFPCISBusyinTblPCs(strTarget) <> 0 Then
             MsgBox(strTarget & " is busy!", MsgBoxStyle.Critical)

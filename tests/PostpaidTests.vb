@@ -163,20 +163,43 @@ Public Class PostpaidTests
     End Sub
 
     <Fact>
+    Public Sub TransferMovesThePCsOpenAccountNotANewerLoggedOffOne()
+        Ui.Reset(True)
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare(0, True)
+                   Dim db As New clsMDBConn
+                   db.CreateNewSessionDebtor("Ann", "PC2", 5, int_ShiftID, 0, -1, "Admin")
+                   db.CreateNewSessionDebtor("Bob", "PC2", 6, int_ShiftID, -1, 0, "Admin")
+                   Ui.OnDialog(Of frmtransferPost)(Sub(d) Later(d, Sub()
+                                                                       d.cboPCName.Text = "PC1"
+                                                                       d.btnOk.PerformClick()
+                                                                   End Sub))
+                   ClickBox(f, f.RdoTransfer, f.btn12)
+                   Assert.Equal({"PC1", "PC2"}, {Row("select PCName from tblTempDebtors where PPassword = 5")(0), Row("select PCName from tblTempDebtors where PPassword = 6")(0)})
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TransferIsRefusedForALaptopAndABusyOrMissingTarget()
         Ui.Reset(True)
         Ui.Run(Sub()
                    Dim f As Form1 = Prepare(0, True)
                    Dim db As New clsMDBConn
+                   Dim offered As Integer = -1
                    OpenSession(f, "Ann")
-                   db.MakePCBusy("PC2", -1)
+                   db.updatePCNameandPosition("PC2", "12", "btn12", 1, 1, "127.0.0.1")
                    Ui.OnDialog(Of frmtransferPost)(Sub(d) Later(d, Sub()
+                                                                       offered = d.cboPCName.Items.Count
                                                                        d.btnOk.PerformClick()
                                                                        d.cboPCName.Text = "PC2"
                                                                        d.btnOk.PerformClick()
+                                                                       db.updatePCNameandPosition("PC2", "12", "btn12", 1, 0, "127.0.0.1")
+                                                                       db.MakePCBusy("PC2", -1)
+                                                                       d.btnOk.PerformClick()
                                                                    End Sub))
                    ClickBox(f, f.RdoTransfer, f.btn11)
-                   Assert.Equal({"PC to transfer to required!", "PC2 is busy!"}, Ui.Messages.ToArray())
+                   Assert.Equal(0, offered)
+                   Assert.Equal({"PC to transfer to required!", "Cannot transfer to a laptop!", "PC2 is busy!"}, Ui.Messages.ToArray())
                    Assert.Equal("PC1", Row("select PCName from tblTempDebtors")(0))
                    db.updatePCNameandPosition("PC1", "11", "btn11", 1, 1, "127.0.0.1")
                    ClickBox(f, f.RdoTransfer, f.btn11)

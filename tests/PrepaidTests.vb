@@ -109,6 +109,22 @@ Public Class PrepaidTests
     End Sub
 
     <Fact>
+    Public Sub PrepaidProductMadeInTheProductWindowIsOfferedForANewSession()
+        Start(product:=False)
+        Drive(Of frmContractTimeCostMain)(Sub(f)
+                                              f.txtProductName.Text = "Half hour"
+                                              f.txtMinutes.Text = "30"
+                                              f.txtCost.Text = "6"
+                                              f.txtMB.Text = "0"
+                                              f.cboCategory.SelectedItem = "Prepaid"
+                                              f.btnAdd.PerformClick()
+                                          End Sub)
+        Ui.Run(Sub() Ui.Main().MenuItem10.PerformClick())
+        Dim pswd As String = NewSession()
+        Assert.Equal(1800, New clsMDBConn().getAddtime(pswd))
+    End Sub
+
+    <Fact>
     Public Sub ExtendAddsTime()
         Start()
         Dim pswd As String = NewSession()
@@ -155,6 +171,10 @@ Public Class PrepaidTests
         Prepay(f1.RdoTransfer)
         Assert.Equal({"PC02"}, offered)
         Assert.Equal({"Prepaid: PC01 will be logged off before transfer. Proceed?", "Session transferred to PC02!"}, Ui.Messages)
+        Ui.Run(Sub()
+                   Assert.Equal({"PC01", "PC02" & vbLf & "Ready for use" & vbLf & "PSWD:" & pswd}, {f1.btn11.Text, f1.btn12.Text})
+                   Assert.Equal({Color.Black, Color.MediumSeaGreen}, {f1.btn11.BackColor, f1.btn12.BackColor})
+               End Sub)
         Assert.Equal("-1", New clsMDBConn().getPSWDforMostRecentUser("PC01"))
         Assert.Equal("Yes,3600", Request(pswd & ",PC02" & "01dzin"))
     End Sub

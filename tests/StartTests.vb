@@ -126,6 +126,20 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub EndShiftListShowsEachSessionsCostAndMB()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim conn As New clsMDBConn
+                   conn.CreateNewSessionDebtor("Jane", "PC01", 7, int_ShiftID, 0, 0, "Admin")
+                   conn.UploadtimeInTempDebtors("7", 600, 2.5, "PC01", 2500000, 0, 0, 0)
+                   Dim f As New frmEndShift
+                   f.Show()
+                   Assert.Equal({"2.50", "2.5"}, {CStr(f.DataGrid1.Item(0, 4)), CStr(f.DataGrid1.Item(0, 5))})
+                   f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ShiftHistoryListsTheShifts()
         Ui.Reset()
         Ui.Run(Sub()
