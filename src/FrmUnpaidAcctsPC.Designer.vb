@@ -63,9 +63,7 @@ Partial Public Class FrmUnpaidAcctsPC
         Me.Controls.Add(Me.DataGrid1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(576, 450)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(576, 450)
         Me.Name = "FrmUnpaidAcctsPC"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "List of PC or Table specific unprocesed payments"

@@ -392,9 +392,7 @@ Partial Class MDIForm
         Me.ClientSize = New System.Drawing.Size(624, 617)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.IsMdiContainer = True
-        Me.MaximumSize = New System.Drawing.Size(640, 655)
         Me.Menu = Me.MainMenu1
-        Me.MinimumSize = New System.Drawing.Size(640, 655)
         Me.Name = "MDIForm"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.ResumeLayout(False)

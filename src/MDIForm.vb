@@ -1129,6 +1129,12 @@ Public Class MDIForm
                 int_ShiftID = MyMDBUtil.getHighestShiftNo
                 frm1.Show()
                 setFormCaption()
+                ' Under Mono the bar of a maximized Form1 is a copy of MainMenu1, made once: make it anew
+                Dim bar As Menu = CType(sender, MenuItem).GetMainMenu()
+                If bar IsNot MainMenu1 Then
+                    While bar.MenuItems.Count > 1 : bar.MenuItems.RemoveAt(1) : End While
+                    bar.MergeMenu(MainMenu1)
+                End If
             Else
                 MenuItem13.Visible = True
                 MenuItem3.Visible = False

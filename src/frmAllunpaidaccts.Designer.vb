@@ -71,9 +71,7 @@ Partial Class frmAllunpaidaccts
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnClose, Me.btnDelete, Me.DataGrid1})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(592, 476)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(592, 476)
         Me.Name = "frmAllunpaidaccts"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "List of all unprocesed payments"

@@ -99,7 +99,7 @@ Partial Class frmContractBalances
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmContractBalances"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Contract balances"
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

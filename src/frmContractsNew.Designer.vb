@@ -291,7 +291,7 @@ Partial Class frmContractsNew
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmContractsNew"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Contracts"
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGrid2, System.ComponentModel.ISupportInitialize).EndInit()

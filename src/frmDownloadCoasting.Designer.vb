@@ -228,9 +228,7 @@ Partial Class frmDownloadCoasting
         Me.Controls.Add(Me.Label4)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(496, 376)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(496, 376)
         Me.Name = "frmDownloadCoasting"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Costing of excessive downloading"

@@ -67,7 +67,7 @@ Partial Class frmEndShift
         Me.DataGrid1.Location = New System.Drawing.Point(16, 48)
         Me.DataGrid1.Name = "DataGrid1"
         Me.DataGrid1.Size = New System.Drawing.Size(464, 224)
-        Me.DataGrid1.TabIndex = 4
+        Me.DataGrid1.TabIndex = 0
         '
         'frmEndShift
         '

@@ -97,9 +97,7 @@ Partial Class frmExtendTimePost
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.BtnLogOff, Me.DataGrid1, Me.txtCustName, Me.Label2, Me.btnCancel, Me.btnOk})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(536, 305)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(536, 305)
         Me.Name = "frmExtendTimePost"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Post payment - Extend session/Log off "

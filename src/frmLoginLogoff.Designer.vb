@@ -111,7 +111,7 @@ Partial Class frmLoginLogoff
         Me.lblcost.ForeColor = System.Drawing.Color.Red
         Me.lblcost.Location = New System.Drawing.Point(128, 200)
         Me.lblcost.Name = "lblcost"
-        Me.lblcost.Size = New System.Drawing.Size(120, 32)
+        Me.lblcost.Size = New System.Drawing.Size(120, 36)
         Me.lblcost.TabIndex = 4
         '
         'Label3
@@ -288,9 +288,7 @@ Partial Class frmLoginLogoff
         Me.ForeColor = System.Drawing.Color.Black
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(392, 355)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(392, 355)
         Me.Name = "frmLoginLogoff"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Prepayment - Extend current or most recent session"

@@ -69,7 +69,7 @@ Partial Class frmNewSessionPost
         '
         Me.Label3.Location = New System.Drawing.Point(68, 96)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(70, 12)
+        Me.Label3.Size = New System.Drawing.Size(70, 15)
         Me.Label3.TabIndex = 3
         Me.Label3.Text = "Password:"
         '
@@ -104,7 +104,7 @@ Partial Class frmNewSessionPost
         '
         Me.Label4.Location = New System.Drawing.Point(68, 64)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(70, 12)
+        Me.Label4.Size = New System.Drawing.Size(70, 15)
         Me.Label4.TabIndex = 7
         Me.Label4.Text = "PC Name:"
         '
@@ -117,9 +117,7 @@ Partial Class frmNewSessionPost
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnCancel, Me.btnOk, Me.lblPswd, Me.Label3, Me.lblPCName, Me.txtCustName, Me.Label4, Me.Label2})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(352, 200)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(352, 200)
         Me.Name = "frmNewSessionPost"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Post payment - Create a new PC session"

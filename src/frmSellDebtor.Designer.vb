@@ -400,7 +400,7 @@ Partial Class frmSellDebtor
         Me.lbltotalAmntOwed.ForeColor = System.Drawing.Color.IndianRed
         Me.lbltotalAmntOwed.Location = New System.Drawing.Point(16, 16)
         Me.lbltotalAmntOwed.Name = "lbltotalAmntOwed"
-        Me.lbltotalAmntOwed.Size = New System.Drawing.Size(200, 24)
+        Me.lbltotalAmntOwed.Size = New System.Drawing.Size(200, 26)
         Me.lbltotalAmntOwed.TabIndex = 0
         Me.lbltotalAmntOwed.TextAlign = System.Drawing.ContentAlignment.BottomRight
         '
@@ -410,7 +410,7 @@ Partial Class frmSellDebtor
         Me.lblPCWasnotused.ForeColor = System.Drawing.Color.LightCoral
         Me.lblPCWasnotused.Location = New System.Drawing.Point(144, 8)
         Me.lblPCWasnotused.Name = "lblPCWasnotused"
-        Me.lblPCWasnotused.Size = New System.Drawing.Size(320, 32)
+        Me.lblPCWasnotused.Size = New System.Drawing.Size(320, 34)
         Me.lblPCWasnotused.TabIndex = 19
         Me.lblPCWasnotused.Text = "PC WAS NOT USED!"
         Me.lblPCWasnotused.Visible = False
@@ -466,9 +466,7 @@ Partial Class frmSellDebtor
         Me.Controls.Add(Me.lblPCWasnotused)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(600, 500)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(600, 500)
         Me.Name = "frmSellDebtor"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Post payment: Process payment"

@@ -58,9 +58,7 @@ Partial Public Class frmShiftHistory
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnClose, Me.DataGrid1})
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(592, 452)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(592, 452)
         Me.Name = "frmShiftHistory"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Shift History"
