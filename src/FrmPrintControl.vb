@@ -105,9 +105,7 @@ Public Class FrmPrintControl
 
         dtJobs = getPrintJobs()
         strListedJobs = listedJobs(dtJobs)
-        Me.DataGrid1.DataSource = dtJobs
-        ' Mono's DataGrid fails when a list without rows gets the focus, so an empty list is disabled.
-        Me.DataGrid1.Enabled = (dtJobs.Rows.Count > 0)
+        Me.DataGrid1.DataSource = New DataView(dtJobs) With {.AllowNew = False}
     End Sub
 
     Private Function listedJobs(ByVal dt As DataTable) As String

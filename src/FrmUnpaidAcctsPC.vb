@@ -170,7 +170,7 @@ Public Class FrmUnpaidAcctsPC
 
         If int_DGrowcount >= 0 Then
             With Me.DataGrid1
-                .DataSource = ds_payBF.Tables(0)
+                .DataSource = New DataView(ds_payBF.Tables(0)) With {.AllowNew = False}
             End With
         End If
     End Sub

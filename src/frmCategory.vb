@@ -43,7 +43,7 @@ Public Class frmCategory
             .Add(dtcPrice)
         End With
         DataGrid1.TableStyles.Add(TS)
-        DataGrid1.DataSource = mytbl
+        DataGrid1.DataSource = New DataView(mytbl) With {.AllowNew = False}
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click

@@ -39,13 +39,9 @@ Public Class frmContractBalances
     Public Sub populateGrid()
         Dim objdbconn As New clsMDBConn
         Dim dt As DataTable = objdbconn.getDSContractNames.Tables(0)
-        ' Bound only with rows, as in frmShiftHistory: Mono's DataGrid fails when an empty bound grid
-        ' gets the focus.
-        If dt.Rows.Count > 0 Then
-            DataGrid1.DataSource = dt
-        Else
-            DataGrid1.DataSource = Nothing
-        End If
+        ' A view that adds no new row, as in frmShiftHistory: Mono's DataGrid fails when a grid bound
+        ' to an empty table, or left unbound, gets the focus and loses it.
+        DataGrid1.DataSource = New DataView(dt) With {.AllowNew = False}
     End Sub
 
     ''' <summary>

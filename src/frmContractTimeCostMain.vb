@@ -69,9 +69,7 @@ Public Class frmContractTimeCostMain
         Me.DataGrid1.TableStyles.Add(ts)
 
         dtPackages = objdbconn.getDSContracttimeandCost.Tables(0)
-        Me.DataGrid1.DataSource = dtPackages
-        ' Mono's DataGrid fails when a list without rows gets the focus, so an empty list is disabled.
-        Me.DataGrid1.Enabled = (dtPackages.Rows.Count > 0)
+        Me.DataGrid1.DataSource = New DataView(dtPackages) With {.AllowNew = False}
         showRow()
     End Sub
 

@@ -93,14 +93,11 @@ Public Class frmContractsNew
     End Sub
 
     ''' <summary>
-    ''' Binds a table with rows only: Mono's DataGrid fails when an empty bound grid gets the focus.
+    ''' Binds a view of the table that adds no new row: Mono's DataGrid fails when a grid bound to
+    ''' an empty table, or left unbound, gets the focus and loses it.
     ''' </summary>
     Private Sub bindGrid(ByVal grid As DataGrid, ByVal dt As DataTable)
-        If dt.Rows.Count > 0 Then
-            grid.DataSource = dt
-        Else
-            grid.DataSource = Nothing
-        End If
+        grid.DataSource = New DataView(dt) With {.AllowNew = False}
     End Sub
 
     Private Sub DataGrid1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.CurrentCellChanged
@@ -114,10 +111,10 @@ Public Class frmContractsNew
         Dim objdbconn As New clsMDBConn
         Dim objgeneral As New ClsGeneral
         Dim str_balance As String
-        If DataGrid1.DataSource Is Nothing Then
+        If CType(DataGrid1.DataSource, DataView).Count = 0 Then
             str_ContractID = ""
-            DataGrid2.DataSource = Nothing
-            DataGrid3.DataSource = Nothing
+            bindGrid(DataGrid2, objdbconn.getDSPurchaseHistory("0").Tables(0))
+            bindGrid(DataGrid3, objdbconn.getDSPCUseHistory("0").Tables(0))
             lblTimeBalance.Text = ""
             lblMBBalance.Text = ""
             lblPurchaseBalance.Text = ""

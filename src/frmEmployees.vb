@@ -38,9 +38,7 @@ Public Class frmEmployees
         Me.DataGrid1.TableStyles.Add(ts)
 
         dtEmployees = objdbconn.getDSEmployees.Tables(0)
-        Me.DataGrid1.DataSource = dtEmployees
-        ' Mono's DataGrid fails when a list without rows gets the focus, so an empty list is disabled.
-        Me.DataGrid1.Enabled = (dtEmployees.Rows.Count > 0)
+        Me.DataGrid1.DataSource = New DataView(dtEmployees) With {.AllowNew = False}
         showRow()
     End Sub
 

@@ -182,14 +182,15 @@ Public Class frmEndShift
 
         Me.DataGrid1.TableStyles.Add(MyDGrid_TableStyle)
 
-        ' This count sets how many rows EndShiftTransaction walks. With no rows the grid is left
-        ' unbound.
+        ' This count sets how many rows EndShiftTransaction walks. The grid is bound even with no
+        ' rows, to a view that adds no new row: Mono's DataGrid fails when an empty table's grid
+        ' loses the focus. With no rows it is also disabled: Mono's tick column, current on row 0,
+        ' then writes or redraws a row that is not there when the grid loses the focus.
         int_DGrowcount = MyDataset.Tables(0).Rows.Count
-        If int_DGrowcount > 0 Then
-            With DataGrid1
-                .DataSource = tblTicks
-            End With
-        End If
+        With DataGrid1
+            .DataSource = New DataView(tblTicks) With {.AllowNew = False}
+            .Enabled = (int_DGrowcount > 0)
+        End With
     End Sub
 
     Private Sub btnDonotendshift_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDonotendshift.Click

@@ -153,7 +153,7 @@ Public Class frmExtendTimePost
         ' Rows.Count is never negative, so the grid is bound even when there are no rows.
         If int_DGrowcount >= 0 Then
             With DataGrid1
-                .DataSource = dsGrid.Tables(0)
+                .DataSource = New DataView(dsGrid.Tables(0)) With {.AllowNew = False}
             End With
         End If
 

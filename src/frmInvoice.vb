@@ -15,6 +15,8 @@ Public Class frmInvoice
             .Add(ReportColumn("Amount", "Amount", 90, "#0.00"))
         End With
         Me.DataGrid1.TableStyles.Add(boldStyleTable)
+        ' Empty until Show: Mono's DataGrid fails when an unbound grid gets the focus and loses it.
+        DataGrid1.DataSource = New DataView(New DataTable("XXX")) With {.AllowNew = False}
 
         ' Name, RegNo, TelNo, Fax, Email, Website, PostalAddress, PhysicalAddress, VatRegNo
         lblCompany.Text = arrCompany(0) & vbCrLf & arrCompany(7) & vbCrLf & arrCompany(6) & vbCrLf & _
@@ -36,7 +38,7 @@ Public Class frmInvoice
             Exit Sub
         End If
         Me.Text = "Tax invoice no. " & nudInvoice.Value & ", " & CDate(dt.Rows(0).Item("PaymentTime")).ToString("ddd dd MMM yy HH:mm")
-        DataGrid1.DataSource = dt
+        DataGrid1.DataSource = New DataView(dt) With {.AllowNew = False}
         ' The amounts include the tax.
         lblTotal.Text = "Total: " & g_str_currency & Format(dbl_Total, "#0.00") & vbCrLf & _
             "Includes VAT at " & dbl_TaxPcnt & "%: " & g_str_currency & Format(dbl_Total * dbl_TaxPcnt / (100 + dbl_TaxPcnt), "#0.00")

@@ -57,9 +57,7 @@ Public Class frmProductsandPrices
         Me.DataGrid1.TableStyles.Add(ts)
 
         dtProducts = objdbconn.getDSProductsandPrices.Tables(0)
-        Me.DataGrid1.DataSource = dtProducts
-        ' Mono's DataGrid fails when a list without rows gets the focus, so an empty list is disabled.
-        Me.DataGrid1.Enabled = (dtProducts.Rows.Count > 0)
+        Me.DataGrid1.DataSource = New DataView(dtProducts) With {.AllowNew = False}
         showRow()
     End Sub
 

@@ -110,7 +110,7 @@ Partial Class frmSalesDetailed2
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmSalesDetailed2"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Sales detailed"
         CType(Me.nudShift, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()

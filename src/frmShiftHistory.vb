@@ -87,13 +87,11 @@ Partial Public Class frmShiftHistory
         ' A second call on the same form would add another style with this mapping name, which the
         ' collection rejects, so this method must run only once per instance.
         Me.DataGrid1.TableStyles.Add(boldStyleTable)
-        ' With no rows the grid stays unbound and appears empty; a table must still be present at
+        ' With no rows the grid shows only its column headers; a table must still be present at
         ' index 0.
-        If ds.Tables(0).Rows.Count > 0 Then
-            With DataGrid1
-                .DataSource = ds.Tables(0)
-            End With
-        End If 'End of ds.tables(0)
+        With DataGrid1
+            .DataSource = New DataView(ds.Tables(0)) With {.AllowNew = False}
+        End With
     End Sub
 
 

@@ -26,29 +26,6 @@ Public Class ContractTests
     End Sub
 
     ''' <summary>
-    ''' Opens a window through open and runs work on it once it shows, outside the dialog-answering
-    ''' timer so that the message boxes work raises are answered too; then closes and disposes it.
-    ''' </summary>
-    Private Shared Sub Dialog(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
-        Dim failure As Exception = Nothing, shown As T = Nothing
-        Ui.OnDialog(Of T)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                                      shown = f
-                                                                      Try
-                                                                          work(f)
-                                                                      Catch ex As Exception
-                                                                          failure = ex
-                                                                      End Try
-                                                                      f.Close()
-                                                                  End Sub)))
-        Ui.Run(Sub()
-                   open()
-                   ' ShowDialog leaves the closed window undisposed; its finalizer fails under Mono.
-                   If shown IsNot Nothing Then shown.Dispose()
-               End Sub)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
-    End Sub
-
-    ''' <summary>
     ''' The contracts window, opened by Form1's Contracts button.
     ''' </summary>
     Private Shared Sub Contracts(ByVal work As Action(Of frmContractsNew))
@@ -140,7 +117,7 @@ Public Class ContractTests
                       strTime = f.lblTimeBalance.Text
                       strMB = f.lblMBBalance.Text
                       strLast = f.lblPurchaseBalance.Text
-                      intPurchases = CType(f.DataGrid2.DataSource, DataTable).Rows.Count
+                      intPurchases = CType(f.DataGrid2.DataSource, DataView).Count
                   End Sub)
         Assert.Equal("Time balance: 20:00:00", strTime)
         Assert.Equal("MB balance: 200.0 MB", strMB)
@@ -238,7 +215,7 @@ Public Class ContractTests
         ' The client's next usage update (request 9) is told to log off.
         Assert.Equal("LLogoff,LLogoff", Send("ann,PC1,35990,0,0,0,109dzin"))
         Contracts(Sub(f)
-                      intPCUse = CType(f.DataGrid3.DataSource, DataTable).Rows.Count
+                      intPCUse = CType(f.DataGrid3.DataSource, DataView).Count
                       strPC = f.DataGrid3.Item(0, 1)
                   End Sub)
         Assert.Equal(1, intPCUse)

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Mono.Data.Sqlite
 
 ''' <summary>
@@ -73,11 +72,6 @@ Public Class PostpaidTests
         db.MakePCBusy("PC1", -1)
         Return pswd
     End Function
-
-    ''' <summary>A double click on a grid, as the operator picks a row.</summary>
-    Private Sub DoubleClick(ByVal grid As Control)
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
-    End Sub
 
     ''' <summary>Edit cost on box 11, a double click on its row, then the payment form's action.</summary>
     Private Sub EditCost(ByVal f As Form1, ByVal pay As Action(Of frmSellDebtor))

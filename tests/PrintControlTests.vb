@@ -87,12 +87,12 @@ Public Class PrintControlTests
         Dim listed As String = ""
         For i As Integer = 1 To 40
             Threading.Thread.Sleep(100)
-            Ui.Run(Sub() listed = If(f.DataGrid1.Enabled, CStr(f.DataGrid1.Item(0, 1)), ""))
+            Ui.Run(Sub() listed = If(CType(f.DataGrid1.DataSource, DataView).Count > 0, CStr(f.DataGrid1.Item(0, 1)), ""))
             If listed <> "" Then Exit For
         Next
         Assert.Equal("Notes.pdf", listed)
         Ui.Run(Sub()
-                   Assert.Equal(1, CType(f.DataGrid1.DataSource, DataTable).Rows.Count)
+                   Assert.Equal(1, CType(f.DataGrid1.DataSource, DataView).Count)
                    f.btnDelete.PerformClick()
                End Sub)
         Assert.Equal({"Delete print job Notes.pdf? It will not be printed."}, Ui.Messages.ToArray())

@@ -32,7 +32,7 @@ Public Class ReportTests
 
     ''' <summary>The grid's rows as sorted "key=value" and the total label.</summary>
     Private Shared Function Shown(ByVal dg As DataGrid, ByVal str_Key As String, ByVal str_Value As String, ByVal lblTotal As Label) As String
-        Dim rows = CType(dg.DataSource, DataTable).Rows.Cast(Of DataRow)()
+        Dim rows = CType(dg.DataSource, DataView).Table.Rows.Cast(Of DataRow)()
         Return String.Join(",", rows.Select(Function(r) Trim(r(str_Key) & "") & "=" & Format(Num(r(str_Value)), "0.00")).OrderBy(Function(s) s)) & "|" & lblTotal.Text
     End Function
 
@@ -74,7 +74,7 @@ Public Class ReportTests
                                                       f.btnShow.PerformClick()
                                                       seen.Add(f.lblPeriod.Text & "|" & Shown(f.DataGrid1, "productname", "totalcost", f.lblTotal))
                                                   Next
-                                                  seen.Add(f.DataGrid1.DataSource.GetType().Name)
+                                                  seen.Add(CType(f.DataGrid1.DataSource, DataView).Table.GetType().Name)
                                               Finally
                                                   f.Close()
                                               End Try

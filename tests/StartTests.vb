@@ -147,7 +147,7 @@ Public Class StartTests
                    conn.StartNewShift(Now, "Admin")
                    Dim rows As Integer = -1
                    Ui.OnDialog(Of frmShiftHistory)(Sub(f)
-                                                       rows = CType(f.DataGrid1.DataSource, DataTable).Rows.Count
+                                                       rows = CType(f.DataGrid1.DataSource, DataView).Count
                                                        f.Close()
                                                    End Sub)
                    Ui.Main().MenuItem7.PerformClick()

@@ -88,6 +88,34 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Opens a window through open and runs work on it once it shows, outside the dialog-answering
+    ''' timer so that the message boxes work raises are answered too; then closes and disposes it.
+    ''' </summary>
+    Public Sub Dialog(Of T As Form)(ByVal open As Action, ByVal work As Action(Of T))
+        Dim failure As Exception = Nothing, shown As T = Nothing
+        Ui.OnDialog(Of T)(Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
+                                                                      shown = f
+                                                                      Try
+                                                                          work(f)
+                                                                      Catch ex As Exception
+                                                                          failure = ex
+                                                                      End Try
+                                                                      f.Close()
+                                                                  End Sub)))
+        Ui.Run(Sub()
+                   open()
+                   ' ShowDialog leaves the closed window undisposed; its finalizer fails under Mono.
+                   If shown IsNot Nothing Then shown.Dispose()
+               End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>A double click on a grid, as the operator picks a row.</summary>
+    Public Sub DoubleClick(ByVal grid As Control)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' A fresh database.mdb beside the program, the program's globals as main leaves them, and no
     ''' answered messages or waiting dialog handlers.
     ''' </summary>
