@@ -110,6 +110,11 @@ Public Class FrmOtherProducts
         lblcommentother.Visible = (txtDisc.Text <> "0")
     End Sub
 
+    ''' <summary>Hands Delete on the list to DataGrid1_KeyDown (see HandGridKey).</summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Return HandGridKey(DataGrid1, keyData, AddressOf DataGrid1_KeyDown, Keys.Delete) OrElse MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Private Sub DataGrid1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid1.KeyDown
         Dim myreader As New clsMDBConn
         If e.KeyData = Keys.Delete And dtLines.Rows.Count > 0 Then

@@ -175,6 +175,11 @@ Public Class FrmUnpaidAcctsPC
         End If
     End Sub
 
+    ''' <summary>Hands Enter on the list to DataGrid1_KeyDown (see HandGridKey).</summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Return HandGridKey(DataGrid1, keyData, AddressOf DataGrid1_KeyDown, Keys.Enter) OrElse MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     ''' <summary>
     ''' Enter and double click run the same steps, so a change to one must be made to the other.
     ''' </summary>

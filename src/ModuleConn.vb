@@ -212,4 +212,15 @@ Module ModuleConn
     End Sub
 
 
+    ''' <summary>
+    ''' Mono's DataGrid takes Enter, Escape and Delete itself while it has rows and raises no KeyDown
+    ''' for them, so a window's ProcessCmdKey, which sees each key first, hands the keys its grid's
+    ''' KeyDown handler acts on to that handler. Returns True when the key was handed on.
+    ''' </summary>
+    Public Function HandGridKey(ByVal grid As DataGrid, ByVal keyData As Keys, ByVal handler As KeyEventHandler, ByVal ParamArray gridKeys() As Keys) As Boolean
+        If Not grid.ContainsFocus OrElse Array.IndexOf(gridKeys, keyData) < 0 Then Return False
+        handler(grid, New KeyEventArgs(keyData))
+        Return True
+    End Function
+
 End Module

@@ -166,6 +166,12 @@ Public Class frmAllunpaidaccts
         End If
 
     End Sub
+
+    ''' <summary>Hands Enter on the list to DataGrid1_KeyDown (see HandGridKey).</summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        Return HandGridKey(DataGrid1, keyData, AddressOf DataGrid1_KeyDown, Keys.Enter) OrElse MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Private Sub DataGrid1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGrid1.KeyDown
         Select Case e.KeyData
             Case Keys.Enter   '( key code 13)

@@ -265,6 +265,45 @@ Public Class PostpaidTests
     End Sub
 
     <Fact>
+    Public Sub DeleteVoidsTheSelectedLineAndEscapeClosesProcessPayment()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   Dim totals As New List(Of String)
+                   Dim open As Boolean = True
+                   UsedSession(f)
+                   Ui.OnDialog(Of frmCategory)(Sub(d) Later(d, Sub() d.btnOk.PerformClick()))
+                   EditCost(f, Sub(d)
+                                   d.txtCat.Text = "d"
+                                   d.btnSave.PerformClick()
+                                   totals.Add(d.lbltotalAmntOwed.Text)
+                                   Ui.Press(d.DataGrid1, 0, Keys.Delete)
+                                   totals.Add(d.lbltotalAmntOwed.Text)
+                                   Ui.Press(d.DataGrid1, 0, Keys.Escape)
+                                   open = d.Visible
+                               End Sub)
+                   Assert.Equal({"17.50", "5.00"}, totals)
+                   Assert.False(open)
+                   Dim sql As String = "select Quantity, void from tblTempDebtorSales order by ID"
+                   Assert.Equal({"1", "True"}, Row(sql))
+                   Assert.Equal({"-1", "True"}, Row(sql, 1))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EnterOnASelectedRowOfTheUnprocessedListOpensProcessPayment()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   OpenSession(Prepare(), "Ann")
+                   Dim title As String = Nothing
+                   Ui.OnDialog(Of frmAllunpaidaccts)(Sub(d) Later(d, Sub() Ui.Press(d.DataGrid1, 0, Keys.Enter)))
+                   Ui.OnDialog(Of frmSellDebtor)(Sub(d) Later(d, Sub() title = d.Text))
+                   Ui.Main().MenuItem20.PerformClick()
+                   Assert.StartsWith("Process payment (password-", title)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PaymentCancelledLeavesEverythingAsItWas()
         Ui.Reset()
         Ui.Run(Sub()
@@ -323,6 +362,10 @@ Public Class PostpaidTests
                                                                         d.txtDisc.Text = "0"
                                                                         d.txtCommentOther.Text = ""
                                                                         d.btnSave.PerformClick()
+                                                                        ' A second line, first in the list, taken off again with the Delete key.
+                                                                        d.CombProductName.SelectedIndex = 0
+                                                                        d.btnSave.PerformClick()
+                                                                        Ui.Press(d.DataGrid1, 0, Keys.Delete)
                                                                         total = d.lbltotalAmntOwed.Text
                                                                         d.btnPayment.PerformClick()
                                                                     End Sub))

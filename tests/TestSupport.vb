@@ -116,6 +116,21 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' The operator selects a grid's row by its left margin and presses a key. The key goes the way
+    ''' Mono's message loop takes a key: PreProcessControlMessage, then, if that leaves it, the
+    ''' focused control's WndProc. (SendKeys needs an active window, which Xvfb alone never has.)
+    ''' </summary>
+    Public Sub Press(ByVal grid As DataGrid, ByVal row As Integer, ByVal key As Keys)
+        grid.Focus()
+        grid.CurrentRowIndex = row
+        grid.Select(row)
+        Dim m As Message = Message.Create(grid.Handle, &H100, New IntPtr(key), IntPtr.Zero)
+        If grid.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {m})
+        End If
+    End Sub
+
+    ''' <summary>
     ''' A fresh database.mdb beside the program, the program's globals as main leaves them, and no
     ''' answered messages or waiting dialog handlers.
     ''' </summary>
