@@ -46,7 +46,7 @@ Public Class FrmOtherProducts
         DataGrid1.TableStyles.Clear()
         DataGrid1.TableStyles.Add(TS)
         dtLines = myreader.getDSOtherproductsImmidiate.Tables(0)
-        DataGrid1.DataSource = New DataView(dtLines) With {.AllowNew = False}
+        BindGrid(DataGrid1, dtLines)
         For x = 0 To dtLines.Rows.Count - 1
             dblSum = dblSum + Val(dtLines.Rows(x).Item("Amount"))
         Next

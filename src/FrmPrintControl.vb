@@ -105,7 +105,7 @@ Public Class FrmPrintControl
 
         dtJobs = getPrintJobs()
         strListedJobs = listedJobs(dtJobs)
-        Me.DataGrid1.DataSource = New DataView(dtJobs) With {.AllowNew = False}
+        BindGrid(Me.DataGrid1, dtJobs)
     End Sub
 
     Private Function listedJobs(ByVal dt As DataTable) As String

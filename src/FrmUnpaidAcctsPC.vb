@@ -170,7 +170,7 @@ Public Class FrmUnpaidAcctsPC
 
         If int_DGrowcount >= 0 Then
             With Me.DataGrid1
-                .DataSource = New DataView(ds_payBF.Tables(0)) With {.AllowNew = False}
+                BindGrid(Me.DataGrid1, ds_payBF.Tables(0))
             End With
         End If
     End Sub

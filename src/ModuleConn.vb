@@ -223,4 +223,20 @@ Module ModuleConn
         Return True
     End Function
 
+    ''' <summary>
+    ''' Binds a view of the table that adds no new row: Mono's DataGrid fails when a grid bound to
+    ''' an empty table, or left unbound, gets the focus and loses it. The rows picked in the left
+    ''' margin are unselected first: Mono keeps their numbers across a new DataSource, and the next
+    ''' click or arrow key fails on a number past the end of a shorter list.
+    ''' </summary>
+    Public Sub BindGrid(ByVal grid As DataGrid, ByVal table As DataTable)
+        Dim shown As DataView = TryCast(grid.DataSource, DataView)
+        If shown IsNot Nothing Then
+            For row As Integer = 0 To shown.Count - 1
+                If grid.IsSelected(row) Then grid.UnSelect(row)
+            Next
+        End If
+        grid.DataSource = New DataView(table) With {.AllowNew = False}
+    End Sub
+
 End Module

@@ -160,7 +160,7 @@ Public Class frmAllunpaidaccts
         int_DGrowcount = DS.Tables(0).Rows.Count
         If int_DGrowcount >= 0 Then
             With Me.DataGrid1
-                .DataSource = New DataView(DS.Tables(0)) With {.AllowNew = False}
+                BindGrid(Me.DataGrid1, DS.Tables(0))
 
             End With
         End If

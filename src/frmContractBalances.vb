@@ -41,7 +41,7 @@ Public Class frmContractBalances
         Dim dt As DataTable = objdbconn.getDSContractNames.Tables(0)
         ' A view that adds no new row, as in frmShiftHistory: Mono's DataGrid fails when a grid bound
         ' to an empty table, or left unbound, gets the focus and loses it.
-        DataGrid1.DataSource = New DataView(dt) With {.AllowNew = False}
+        BindGrid(DataGrid1, dt)
     End Sub
 
     ''' <summary>

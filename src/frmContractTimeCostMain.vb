@@ -69,7 +69,7 @@ Public Class frmContractTimeCostMain
         Me.DataGrid1.TableStyles.Add(ts)
 
         dtPackages = objdbconn.getDSContracttimeandCost.Tables(0)
-        Me.DataGrid1.DataSource = New DataView(dtPackages) With {.AllowNew = False}
+        BindGrid(Me.DataGrid1, dtPackages)
         showRow()
     End Sub
 

@@ -85,19 +85,11 @@ Public Class frmContractsNew
         Dim objdbconn As New clsMDBConn
         Dim ds As DataSet = objdbconn.getDSContractNames
         Dim i As Integer
-        bindGrid(DataGrid1, ds.Tables(0))
+        BindGrid(DataGrid1, ds.Tables(0))
         For i = 0 To ds.Tables(0).Rows.Count - 1
             If UCase(DataGrid1.Item(i, 0)) = UCase(strUsername) Then DataGrid1.CurrentCell = New DataGridCell(i, 0)
         Next
         showContract()
-    End Sub
-
-    ''' <summary>
-    ''' Binds a view of the table that adds no new row: Mono's DataGrid fails when a grid bound to
-    ''' an empty table, or left unbound, gets the focus and loses it.
-    ''' </summary>
-    Private Sub bindGrid(ByVal grid As DataGrid, ByVal dt As DataTable)
-        grid.DataSource = New DataView(dt) With {.AllowNew = False}
     End Sub
 
     Private Sub DataGrid1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.CurrentCellChanged
@@ -113,8 +105,8 @@ Public Class frmContractsNew
         Dim str_balance As String
         If CType(DataGrid1.DataSource, DataView).Count = 0 Then
             str_ContractID = ""
-            bindGrid(DataGrid2, objdbconn.getDSPurchaseHistory("0").Tables(0))
-            bindGrid(DataGrid3, objdbconn.getDSPCUseHistory("0").Tables(0))
+            BindGrid(DataGrid2, objdbconn.getDSPurchaseHistory("0").Tables(0))
+            BindGrid(DataGrid3, objdbconn.getDSPCUseHistory("0").Tables(0))
             lblTimeBalance.Text = ""
             lblMBBalance.Text = ""
             lblPurchaseBalance.Text = ""
@@ -134,8 +126,8 @@ Public Class frmContractsNew
         txtPassword.Text = DataGrid1.Item(intRow, 11) & ""
         str_ContractID = DataGrid1.Item(intRow, 13)
 
-        bindGrid(DataGrid2, objdbconn.getDSPurchaseHistory(str_ContractID).Tables(0))
-        bindGrid(DataGrid3, objdbconn.getDSPCUseHistory(str_ContractID).Tables(0))
+        BindGrid(DataGrid2, objdbconn.getDSPurchaseHistory(str_ContractID).Tables(0))
+        BindGrid(DataGrid3, objdbconn.getDSPCUseHistory(str_ContractID).Tables(0))
         lblTimeBalance.Text = "Time balance: " & objgeneral.hhmmssConverter(objdbconn.getSecondsBalanceContract(CInt(str_ContractID)))
         lblMBBalance.Text = "MB balance: " & Format(objdbconn.getMBBalanceContract(CInt(str_ContractID)) / 1000000, "#0.0") & " MB"
         str_balance = objdbconn.getContractPCuseBalance(str_ContractID)

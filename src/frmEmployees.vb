@@ -38,7 +38,7 @@ Public Class frmEmployees
         Me.DataGrid1.TableStyles.Add(ts)
 
         dtEmployees = objdbconn.getDSEmployees.Tables(0)
-        Me.DataGrid1.DataSource = New DataView(dtEmployees) With {.AllowNew = False}
+        BindGrid(Me.DataGrid1, dtEmployees)
         showRow()
     End Sub
 

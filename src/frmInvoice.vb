@@ -38,7 +38,7 @@ Public Class frmInvoice
             Exit Sub
         End If
         Me.Text = "Tax invoice no. " & nudInvoice.Value & ", " & CDate(dt.Rows(0).Item("PaymentTime")).ToString("ddd dd MMM yy HH:mm")
-        DataGrid1.DataSource = New DataView(dt) With {.AllowNew = False}
+        BindGrid(DataGrid1, dt)
         ' The amounts include the tax.
         lblTotal.Text = "Total: " & g_str_currency & Format(dbl_Total, "#0.00") & vbCrLf & _
             "Includes VAT at " & dbl_TaxPcnt & "%: " & g_str_currency & Format(dbl_Total * dbl_TaxPcnt / (100 + dbl_TaxPcnt), "#0.00")

@@ -57,7 +57,7 @@ Public Class frmProductsandPrices
         Me.DataGrid1.TableStyles.Add(ts)
 
         dtProducts = objdbconn.getDSProductsandPrices.Tables(0)
-        Me.DataGrid1.DataSource = New DataView(dtProducts) With {.AllowNew = False}
+        BindGrid(Me.DataGrid1, dtProducts)
         showRow()
     End Sub
 

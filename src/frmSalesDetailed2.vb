@@ -37,7 +37,7 @@ Public Class frmSalesDetailed2
 
         Me.Text = "Sales detailed, shift no. " & str_Shift
         lblPeriod.Text = dsDetailed.tblsalesdetailed2.Rows.Count & " sale line(s)"
-        DataGrid1.DataSource = New DataView(dsDetailed.tblsalesdetailed2) With {.AllowNew = False}
+        BindGrid(DataGrid1, dsDetailed.tblsalesdetailed2)
         lblTotal.Text = "Amounts: " & g_str_currency & Format(SumColumn(dsDetailed.tblsalesdetailed2, "amount"), "#0.00") & _
             "     MB cost: " & g_str_currency & Format(SumColumn(dsDetailed.tblsalesdetailed2, "mbcost"), "#0.00") & _
             "     Discounts: " & g_str_currency & Format(SumColumn(dsDetailed.tblsalesdetailed2, "discount"), "#0.00") & _

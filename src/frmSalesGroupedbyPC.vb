@@ -30,7 +30,7 @@ Public Class frmSalesGroupedbyPC
 
         Me.Text = "Sales grouped by PC, shift no. " & str_Shift
         lblPeriod.Text = sums.Rows.Count & " PC(s)"
-        DataGrid1.DataSource = New DataView(sums) With {.AllowNew = False}
+        BindGrid(DataGrid1, sums)
         lblTotal.Text = "Total discounts: " & g_str_currency & Format(SumColumn(sums, "Discount"), "#0.00") & _
             "     Grand total: " & g_str_currency & Format(SumColumn(sums, "Amount"), "#0.00")
     End Sub

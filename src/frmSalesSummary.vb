@@ -28,7 +28,7 @@ Public Class frmSalesSummary
         Else
             lblPeriod.Text = "No sales in this shift"
         End If
-        DataGrid1.DataSource = New DataView(sums) With {.AllowNew = False}
+        BindGrid(DataGrid1, sums)
         lblTotal.Text = "Total discounts: " & g_str_currency & Format(SumColumn(sums, "Discount"), "#0.00") & _
             "     Grand total: " & g_str_currency & Format(SumColumn(sums, "Amount"), "#0.00")
     End Sub

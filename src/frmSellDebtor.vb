@@ -208,7 +208,7 @@ Public Class frmSellDebtor
 
         If (int_DGrowcount >= 0) Then
             With DataGrid1
-                .DataSource = New DataView(dsOtherproducts.Tables(0)) With {.AllowNew = False}
+                BindGrid(DataGrid1, dsOtherproducts.Tables(0))
             End With
         End If
         displaysum()

@@ -19,7 +19,7 @@ Public Class frmTimeUtilizeByDate
     Private Sub ShowPCUse()
         Dim dt As DataTable = PCUseBetween(dtpFrom.Value, dtpTo.Value)
 
-        DataGrid1.DataSource = New DataView(dt) With {.AllowNew = False}
+        BindGrid(DataGrid1, dt)
         lblTotal.Text = dt.Rows.Count & " session(s)     Total minutes: " & Format(SumColumn(dt, "timeMIN"), "#0.0")
     End Sub
 

@@ -16,7 +16,7 @@ Public Class frmTimeUtilizeByPC
     Private Sub ShowPCUse()
         Dim sums As DataTable = SumByKey(PCUseBetween(dtpFrom.Value, dtpTo.Value), "PCs", "PCName", "timeMIN")
 
-        DataGrid1.DataSource = New DataView(sums) With {.AllowNew = False}
+        BindGrid(DataGrid1, sums)
         lblTotal.Text = sums.Rows.Count & " PC(s)     Total minutes: " & Format(SumColumn(sums, "timeMIN"), "#0.0")
     End Sub
 

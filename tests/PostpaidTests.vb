@@ -248,14 +248,18 @@ Public Class PostpaidTests
                    db.UploadtimeInTempDebtors(db.getlatestDebtorNameID("PC2")(0), 600, 5, "PC2", 0, 0, 0, 0)
                    db.MakePCBusy("PC2", -1)
                    UsedSession(f)
-                   ' The list shows the newest session first; the second row is PC2's.
+                   ' The list shows the newest session first; the second row, picked in the margin, is PC2's.
+                   ' Once paid, the shorter list takes a click.
+                   Dim left As Integer
                    Ui.OnDialog(Of frmAllunpaidaccts)(Sub(d) Later(d, Sub()
-                                                                         d.DataGrid1.CurrentCell = New DataGridCell(1, 0)
-                                                                         DoubleClick(d.DataGrid1)
+                                                                         Ui.Press(d.DataGrid1, 1, Keys.Enter)
+                                                                         Ui.MouseDown(d.DataGrid1)
+                                                                         left = CType(d.DataGrid1.DataSource, DataView).Count
                                                                      End Sub))
                    Ui.OnDialog(Of frmSellDebtor)(Sub(d) Later(d, Sub() d.btnPayment.PerformClick()))
                    Ui.OnDialog(Of frmAmountOwing)(Sub(d) Later(d, Sub() d.btnPay.PerformClick()))
                    Ui.Main().MenuItem20.PerformClick()
+                   Assert.Equal(1, left)
                    Assert.Equal({"PC1"}, Row("select PCName from tblTempDebtors"))
                    Assert.Equal(0, db.CheckIFPCISBusyinTblPCs("PC2"))
                    Assert.Equal(1, db.CheckIFPCISBusyinTblPCs("PC1"))
@@ -374,6 +378,31 @@ Public Class PostpaidTests
                    Assert.Equal({"No data to process!", "Quantity must be numeric!", "Discount cannot be greater than cost price!", "Amount owed by customer: R 25.00" & vbLf & "Accept payment?"}, Ui.Messages.ToArray())
                    Assert.Equal({"Coke ", "2", "25", int_ShiftID}, Row("select ProductName, qnty, Amount, ShiftID from tblSales"))
                    Assert.Equal(0, Rows("select * from tblTempSalesImmidiate").Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AClickAfterTheLastLineIsDeletedLeavesTheOtherLines()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   Dim left As Integer
+                   Dim total As String = Nothing
+                   Ui.OnDialog(Of FrmOtherProducts)(Sub(d) Later(d, Sub()
+                                                                        For qty As Integer = 1 To 3
+                                                                            d.CombProductName.SelectedIndex = 0
+                                                                            d.txtQty.Text = CStr(qty)
+                                                                            d.btnSave.PerformClick()
+                                                                        Next
+                                                                        ' The newest line is first; the last one, Coke x1, goes.
+                                                                        Ui.Press(d.DataGrid1, 2, Keys.Delete)
+                                                                        Ui.MouseDown(d.DataGrid1)
+                                                                        left = CType(d.DataGrid1.DataSource, DataView).Count
+                                                                        total = d.lbltotalAmntOwed.Text
+                                                                    End Sub))
+                   f.btnSellother.PerformClick()
+                   Assert.Equal(2, left)
+                   Assert.Equal("62.50", total)
                End Sub)
     End Sub
 

@@ -125,9 +125,17 @@ Public Module Ui
         grid.CurrentRowIndex = row
         grid.Select(row)
         Dim m As Message = Message.Create(grid.Handle, &H100, New IntPtr(key), IntPtr.Zero)
-        If grid.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then
-            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {m})
-        End If
+        If grid.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Send(grid, m)
+    End Sub
+
+    ''' <summary>The left mouse button goes down on the grid's first cell, sent to its WndProc as Mono's message loop sends it.</summary>
+    Public Sub MouseDown(ByVal grid As DataGrid)
+        Dim cell As Rectangle = grid.GetCellBounds(0, 0)
+        Send(grid, Message.Create(grid.Handle, &H201, New IntPtr(1), New IntPtr((cell.Y + 2) << 16 Or (cell.X + 2))))
+    End Sub
+
+    Private Sub Send(ByVal c As Control, ByVal m As Message)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {m})
     End Sub
 
     ''' <summary>
