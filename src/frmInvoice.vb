@@ -30,14 +30,14 @@ Public Class frmInvoice
 
     Private Sub btnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShow.Click
         Dim objdbconn As New clsMDBConn
-        Dim dt As DataTable = objdbconn.getDsInvoice(CStr(nudInvoice.Value)).Tables(0)
+        Dim dt As DataTable = objdbconn.getDsInvoice(CStr(Val(nudInvoice.Text))).Tables(0)
         Dim dbl_Total As Double = SumColumn(dt, "Amount")
 
         If dt.Rows.Count = 0 Then
-            MsgBox("There is no sale with invoice number " & nudInvoice.Value & ".", MsgBoxStyle.Critical)
+            MsgBox("There is no sale with invoice number " & Val(nudInvoice.Text) & ".", MsgBoxStyle.Critical)
             Exit Sub
         End If
-        Me.Text = "Tax invoice no. " & nudInvoice.Value & ", " & CDate(dt.Rows(0).Item("PaymentTime")).ToString("ddd dd MMM yy HH:mm")
+        Me.Text = "Tax invoice no. " & Val(nudInvoice.Text) & ", " & CDate(dt.Rows(0).Item("PaymentTime")).ToString("ddd dd MMM yy HH:mm")
         BindGrid(DataGrid1, dt)
         ' The amounts include the tax.
         lblTotal.Text = "Total: " & g_str_currency & Format(dbl_Total, "#0.00") & vbCrLf & _

@@ -26,7 +26,7 @@ Public Class frmSalesDetailed2
     Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
         Dim dsDetailed As New DataSetSalesDetailed2
-        Dim str_Shift As String = CStr(nudShift.Value)
+        Dim str_Shift As String = CStr(Val(nudShift.Text))
 
         For Each row As DataRow In objdbconn.getDsSalesofShift(str_Shift).Tables(0).Rows
             ' The total of a line is its amount and the cost of its megabytes.

@@ -19,7 +19,7 @@ Public Class frmSalesGroupedbyPC
 
     Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
-        Dim str_Shift As String = CStr(nudShift.Value)
+        Dim str_Shift As String = CStr(Val(nudShift.Text))
         Dim dt As DataTable = objdbconn.getDsSalesofShift(str_Shift).Tables(0)
 
         ' A pay-after-PC-use sale carries the PC's name as its product name.

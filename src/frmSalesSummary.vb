@@ -19,7 +19,7 @@ Public Class frmSalesSummary
 
     Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
-        Dim str_Shift As String = CStr(nudShift.Value)
+        Dim str_Shift As String = CStr(Val(nudShift.Text))
         Dim sums As DataTable = SumByKey(objdbconn.getDsSalesofShift(str_Shift).Tables(0), "Summary", "ProductCatgry", "Discount", "Amount")
 
         Me.Text = "Sales summary of shift no. " & str_Shift

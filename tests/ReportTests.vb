@@ -89,6 +89,30 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub SalesDetailedShowsTheShiftTypedWithOneKey()
+        Dim seen As New List(Of String)
+        Ui.Reset(True)
+        Ui.OnDialog(Of frmSalesDetailed2)(Sub(f)
+                                              Try
+                                                  ' Each number is one change of the box's own text, as one key makes it.
+                                                  Dim box As TextBox = f.nudShift.Controls.OfType(Of TextBox)().First()
+                                                  For Each str_Shift As String In {"0", "1"}
+                                                      box.Text = str_Shift
+                                                      f.btnShow.PerformClick()
+                                                  Next
+                                                  seen.Add(f.Text & "|" & f.lblPeriod.Text)
+                                              Finally
+                                                  f.Close()
+                                              End Try
+                                          End Sub)
+        Ui.Run(Sub()
+                   MakeSales()
+                   Ui.Main().MenuItem4.PerformClick()
+               End Sub)
+        Assert.Equal({"Sales detailed, shift no. 1|3 sale line(s)"}, seen)
+    End Sub
+
+    <Fact>
     Public Sub SalesGroupedbyPCTotalsThePCUseOfAShift()
         Dim seen As New List(Of String)
         Ui.Reset(True)
