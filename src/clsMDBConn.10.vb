@@ -36,7 +36,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand3.Connection = MyOleDbConnection1
 
             MyOleDbCommand3.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand3.Dispose()
 
 
             MyOleDbConnection1.Close()
@@ -81,7 +81,7 @@ Partial Public Class clsMDBConn
             MyOleDbCommand.Connection = MyOleDbConnection1
             MyOleDbCommand.ExecuteNonQuery()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand.Dispose()
 
             MyOleDbConnection1.Close()
 
@@ -278,7 +278,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
 
             getTblIPvsPCName = tblNames
-            MyOleDbDataAdapter1.Dispose()
+            If MyOleDbDataAdapter1 IsNot Nothing Then MyOleDbDataAdapter1.Dispose()
             MyOleDbConnection1.Close()
 
         End Try
@@ -336,7 +336,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
 
             checkifPCExistsInTblPCS = False
-            sqlDataAdapter1.Dispose()
+            If sqlDataAdapter1 IsNot Nothing Then sqlDataAdapter1.Dispose()
             MyOleDbConnection1.Close()
 
         End Try
@@ -600,7 +600,7 @@ Partial Public Class clsMDBConn
 
         Catch ex As Exception
 
-            objtrans.Rollback()
+            If objtrans IsNot Nothing Then objtrans.Rollback()
             MyOleDbConnection1.Close()
 
             MsgBox(ex.Message + " 200811", MsgBoxStyle.Critical)
@@ -737,7 +737,7 @@ Partial Public Class clsMDBConn
 
         Catch ex As Exception
 
-            objtrans.Rollback()
+            If objtrans IsNot Nothing Then objtrans.Rollback()
             MyOleDbConnection1.Close()
 
             MsgBox(ex.Message + " 200811B-All", MsgBoxStyle.Critical)

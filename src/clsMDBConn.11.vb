@@ -178,7 +178,7 @@ Partial Public Class clsMDBConn
                 Else
                     aBW = "Bandwidth remained unlimited"
                 End If
-                hhmmssDate = "; " & aGeneral.hhmmssConverter(myDataTable.Rows(i)(0)) & "->; " & aGeneral.hhmmssConverter(myDataTable.Rows(i)(0)) & "; " & myDataTable.Rows(i)(1) & "->0.0 MB " & "; " & aBW
+                hhmmssDate = "; " & aGeneral.hhmmssConverter(myDataTable.Rows(i)(0)) & "->" & aGeneral.hhmmssConverter(myDataTable.Rows(i)(0)) & "; " & myDataTable.Rows(i)(1) & "->0.0 MB " & "; " & aBW
                 tUsername = "Username: " & myDataTable.Rows(i)(2) & hhmmssDate & "; First name: " & myDataTable.Rows(i)(3) & "; Last name: " & myDataTable.Rows(i)(4) & "; FurtherID: " & myDataTable.Rows(i)(5) & "; Staff member: " & g_str_employee
                 logrecord = "Contract reset - All customers for (MB)"
                 sqlString = "Insert into tblContractsModifications (ActionName,ActionRecord,ShiftID) VALUES (?,?,?)"

@@ -49,7 +49,7 @@ Partial Public Class clsMDBConn
             End If
             getTbltimeCost = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
         Catch
-            getTbltimeCost = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
+            getTbltimeCost = MyDataTable : MyDataAdapter?.Dispose() : MyOleDbConnection1.Close()
         End Try
     End Function
     'Time and Cost (contract)
@@ -71,7 +71,7 @@ Partial Public Class clsMDBConn
             If Int_Count > 0 Then : getTbltimeCostContract = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close() : Exit Function : End If
             getTbltimeCostContract = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
         Catch
-            getTbltimeCostContract = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
+            getTbltimeCostContract = MyDataTable : MyDataAdapter?.Dispose() : MyOleDbConnection1.Close()
         End Try
     End Function
     'Get PCs
@@ -92,19 +92,17 @@ Partial Public Class clsMDBConn
             If Int_Count > 0 Then : getPCs = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close() : Exit Function : End If
             getPCs = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
         Catch
-            getPCs = MyDataTable : MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
+            getPCs = MyDataTable : MyDataAdapter?.Dispose() : MyOleDbConnection1.Close()
         End Try
     End Function
     'Create Password
     Public Function CreatePassword() As Integer
         'We are creating a function to ensure that the previous created passwd does not match the current created passwod
-        'this wll deliberately create incrementing passwds
-        'to do this, we add 1 or 2 to the prev passwd
+        'each passwd is a fresh value from NextPasswordValue, so it cannot be guessed from the prev passwd
         Dim MyDataAdapter As OleDbDataAdapter
         Dim Str_Query As String
         Dim MyDataTable As DataTable = New DataTable
         Dim int_PWDCreated As Integer
-        Dim MyRandomClass As Random = New Random()
         Try
             Str_Query = "Select top 1 PPassword from tblTemp order by -Id"
             MyOleDbConnection1.Open()
@@ -113,20 +111,20 @@ Partial Public Class clsMDBConn
             i = MyDataAdapter.Fill(MyDataset)
             MyDataTable = MyDataset.Tables(0)
             If i > 0 Then
-                int_PWDCreated = MyRandomClass.Next(1, 3)
-                CreatePassword = MyDataTable.Rows(0)(0) + int_PWDCreated
+                int_PWDCreated = NextPasswordValue()
+                CreatePassword = int_PWDCreated
                 MyDataAdapter.Dispose()
                 MyOleDbConnection1.Close()
                 Exit Function
             Else
-                int_PWDCreated = MyRandomClass.Next(1, 5)
+                int_PWDCreated = NextPasswordValue()
                 MyDataAdapter.Dispose()
                 MyOleDbConnection1.Close()
                 Return int_PWDCreated
             End If
         Catch ex As Exception
-            int_PWDCreated = MyRandomClass.Next(1, 5)
-            MyDataAdapter.Dispose()
+            int_PWDCreated = NextPasswordValue()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return int_PWDCreated
         End Try
@@ -264,7 +262,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch ex As Exception
             CheckIFAcctISLoggedOff = -1
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -302,7 +300,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch ex As Exception
             CheckIFAcctISLoggedOffContract = -1
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -343,7 +341,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch ex As Exception
             CheckIFAcctISLoggedOffDebtor = -1
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -378,7 +376,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch ex As Exception
             CheckIFPCISBusyinTblPCs = -1
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -456,7 +454,7 @@ Partial Public Class clsMDBConn
                 Return -1
             End If
         Catch
-            MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
+            MyDataAdapter?.Dispose() : MyOleDbConnection1.Close()
             Return -1
         End Try
     End Function
@@ -481,7 +479,7 @@ Partial Public Class clsMDBConn
                 Return -1
             End If
         Catch
-            MyDataAdapter.Dispose() : MyOleDbConnection1.Close()
+            MyDataAdapter?.Dispose() : MyOleDbConnection1.Close()
             Return -1
         End Try
     End Function
@@ -541,7 +539,7 @@ Partial Public Class clsMDBConn
                 Return 1
             End If
         Catch
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -570,7 +568,7 @@ Partial Public Class clsMDBConn
                 Return -1
             End If
         Catch
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -603,7 +601,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return myArray
         Catch
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
             myArray(0) = "false"
             myArray(1) = "false"
@@ -636,7 +634,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return "-1"
         Catch
-            MyDataAdapter.Dispose()
+            If MyDataAdapter IsNot Nothing Then MyDataAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return "-1"
         End Try

@@ -17,7 +17,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand2.Connection = MyOleDbConnection1
             MyOleDbCommand2.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand2.Dispose()
             MyOleDbConnection1.Close()
             updatePCNameandPosition = True
         Catch ex As Exception
@@ -96,7 +96,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             Try
                 MsgBox(ex.Message & " 200841", MsgBoxStyle.Critical)
-                MyTransaction.Rollback()
+                If MyTransaction IsNot Nothing Then MyTransaction.Rollback()
                 MyOleDbConnection1.Close()
 
                 MyOleDbConnection1.Close()
@@ -114,7 +114,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand2.Connection = MyOleDbConnection1
             MyOleDbCommand2.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand2.Dispose()
             MyOleDbConnection1.Close()
             DeleteEmployees = True
         Catch ex As Exception
@@ -133,7 +133,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand2.Connection = MyOleDbConnection1
             MyOleDbCommand2.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand2.Dispose()
             MyOleDbConnection1.Close()
             DeleteAllUnpaidAcctsDebtor = True
         Catch ex As Exception
@@ -253,12 +253,12 @@ Partial Public Class clsMDBConn
             MyOleDbCommand2.ExecuteNonQuery()
 
             MyTransaction.Commit()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand2.Dispose()
             MyOleDbConnection1.Close()
             EditContracts = True
         Catch ex As Exception
             EditContracts = False
-            MyTransaction.Rollback()
+            If MyTransaction IsNot Nothing Then MyTransaction.Rollback()
             MyOleDbConnection1.Close()
             MsgBox(ex.Message & " 7", MsgBoxStyle.Critical)
             MyOleDbConnection1.Close()
@@ -284,7 +284,7 @@ Partial Public Class clsMDBConn
             strQnty = objclsgeneral.hhmmssConverter(int_SecondsBought)
             strSQL3 = "Insert into tblSales (shiftID,ProductName,ProductCatGry,qnty,Amount,employee,MMegabytes) VALUES (?,?,?,?,?,?,?)"
 
-            strSQL4 = "Insert into tblContractPayments (ContractID,SecondsBought,SecondsBalance,Amount,ShiftID,employee,MBbought,MBbalance) VALUES (" & int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & dbl_Cost & ",?,?," & int_MBBought & "," & int_MBBalance & ")"
+            strSQL4 = "Insert into tblContractPayments (ContractID,SecondsBought,SecondsBalance,Amount,ShiftID,employee,MBbought,MBbalance) VALUES (?,?,?,?,?,?,?,?)"
             Dim objclsgeneral2 As New ClsGeneral
             Dim strActionRecord2, strSQL7 As String
             objclsgeneral2.hhmmssConverter(int_SecondsBought)
@@ -320,19 +320,25 @@ Partial Public Class clsMDBConn
             MyOleDbCommand2.CommandText = strSQL4
             MyOleDbCommand2.Connection = MyOleDbConnection1
             MyOleDbCommand2.Parameters.Clear()
+            MyOleDbCommand2.Parameters.AddWithValue("@ContractID", int_ContractID)
+            MyOleDbCommand2.Parameters.AddWithValue("@SecondsBought", int_SecondsBought)
+            MyOleDbCommand2.Parameters.AddWithValue("@SecondsBalance", int_SecondsBalance)
+            MyOleDbCommand2.Parameters.AddWithValue("@Amount", dbl_Cost)
             MyOleDbCommand2.Parameters.AddWithValue("@ShiftID", int_ShiftID)
             MyOleDbCommand2.Parameters.AddWithValue("@employee", If(str_Employee, ""))
+            MyOleDbCommand2.Parameters.AddWithValue("@MBbought", int_MBBought)
+            MyOleDbCommand2.Parameters.AddWithValue("@MBbalance", int_MBBalance)
             MyOleDbCommand2.ExecuteNonQuery()
 
             MyTransaction.Commit()
 
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand2.Dispose()
             MyOleDbConnection1.Close()
 
             SellContract = True
         Catch ex As Exception
             MyTransaction.Rollback()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand2.Dispose()
             MyOleDbConnection1.Close()
             MsgBox(ex.Message & " 9", MsgBoxStyle.Critical)
             SellContract = False
@@ -352,7 +358,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             MyOleDbCommand2.Connection = MyOleDbConnection1
             MyOleDbCommand2.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            MyOleDbCommand2.Dispose()
             MyOleDbConnection1.Close()
             EditEmployees = True
         Catch ex As Exception

@@ -89,7 +89,7 @@ Partial Public Class clsMDBConn
             ' Commit makes the contract row and its "Contract Add New" log row persist together.
             ' The catch rolls back both.
             objTrans1.Commit()
-            MyOleDbConnection1.Dispose()
+            objCommand1.Dispose()
             MyOleDbConnection1.Close()
 
 
@@ -133,7 +133,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             objCommand2.Connection = MyOleDbConnection1
             objCommand2.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            objCommand2.Dispose()
             MyOleDbConnection1.Close()
 
             Return True
@@ -316,7 +316,7 @@ Partial Public Class clsMDBConn
 
             'inserts into tblContarctPayments
             Dim strsqlAddContractPayments As String
-            Dim strValues1 As String = int_ContractID & "," & int_SecondsBought & "," & int_SecondsBalance & "," & dbl_Cost & "," & int_ShiftID & ",?," & int_MBBought & "," & int_MBBalance & ""
+            Dim strValues1 As String = "?,?,?,?,?,?,?,?"
             strsqlAddContractPayments = "Insert into tblContractPayments (ContractID,SecondsBought,SecondsBalance,Amount,ShiftID,employee,MBbought,MBbalance) " & "VALUES (" & strValues1 & ")"
 
 
@@ -337,20 +337,27 @@ Partial Public Class clsMDBConn
             objCommand1.CommandText = strsqlAddContractPayments
             objCommand1.Connection = MyOleDbConnection1
             ' OLE DB binds "?" by position. The three parameters from the sales insert must be
-            ' cleared first, because the payments insert has a single placeholder, for employee.
+            ' cleared first, because the payments insert has placeholders of its own.
             objCommand1.Parameters.Clear()
+            objCommand1.Parameters.AddWithValue("?", int_ContractID)
+            objCommand1.Parameters.AddWithValue("?", int_SecondsBought)
+            objCommand1.Parameters.AddWithValue("?", int_SecondsBalance)
+            objCommand1.Parameters.AddWithValue("?", dbl_Cost)
+            objCommand1.Parameters.AddWithValue("?", int_ShiftID)
             objCommand1.Parameters.AddWithValue("?", If(str_Employee, ""))
+            objCommand1.Parameters.AddWithValue("?", int_MBBought)
+            objCommand1.Parameters.AddWithValue("?", int_MBBalance)
             objCommand1.ExecuteNonQuery()
 
             objTrans1.Commit()
-            MyOleDbConnection1.Dispose()
+            objCommand1.Dispose()
             MyOleDbConnection1.Close()
 
             Return True
 
         Catch ex As Exception
             objTrans1.Rollback()
-            MyOleDbConnection1.Dispose()
+            objCommand1.Dispose()
             MyOleDbConnection1.Close()
             MsgBox(ex.Message & " 9", MsgBoxStyle.Critical)
             Return False
@@ -402,7 +409,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             MsgBox(ex.Message & " 10", MsgBoxStyle.OkOnly)
             MyOleDbConnection1.Close()
-            myDataApter3.Dispose()
+            If myDataApter3 IsNot Nothing Then myDataApter3.Dispose()
             Return 0
         End Try
     End Function
@@ -449,7 +456,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             MsgBox(ex.Message & " 10", MsgBoxStyle.OkOnly)
             MyOleDbConnection1.Close()
-            myDataApter3.Dispose()
+            If myDataApter3 IsNot Nothing Then myDataApter3.Dispose()
             Return 0
         End Try
     End Function
@@ -659,7 +666,7 @@ Partial Public Class clsMDBConn
             arr(1) = "-1"
             arr(2) = "-1"
             arr(3) = "-1"
-            myDataApter4.Dispose()
+            If myDataApter4 IsNot Nothing Then myDataApter4.Dispose()
             MyOleDbConnection1.Close()
             Return arr
         End Try

@@ -55,7 +55,7 @@ Partial Public Class clsMDBConn
                 Return myDataTable
             End If
         Catch ex As Exception
-            myOleDbDataAdapter.Dispose()
+            If myOleDbDataAdapter IsNot Nothing Then myOleDbDataAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return myDataTable
         End Try
@@ -186,7 +186,7 @@ Partial Public Class clsMDBConn
             myArray(3) = "-1"
             myArray(4) = "-1"
             myArray(5) = "-1"
-			myOleDbDataAdapter.Dispose()
+			If myOleDbDataAdapter IsNot Nothing Then myOleDbDataAdapter.Dispose()
 			MyOleDbConnection1.Close()
 			Return myArray
 		End Try
@@ -219,7 +219,7 @@ Partial Public Class clsMDBConn
 			End If
 		Catch ex As Exception
 			MsgBox(ex.Message & " 17")
-			myOleDbDataAdapter.Dispose()
+			If myOleDbDataAdapter IsNot Nothing Then myOleDbDataAdapter.Dispose()
 			MyOleDbConnection1.Close()
 			Return 0
 		End Try
@@ -446,13 +446,18 @@ Partial Public Class clsMDBConn
                 myoledbcommand.Connection = MyOleDbConnection1
                 myoledbcommand.ExecuteNonQuery()
 
-                Dim myString2 As String = "'" & ModuleConn.int_ShiftID & "',?,'" & myDataTable.Rows(0).Item(2) & "',?,'" & myDataTable.Rows(0).Item(7) & "','" & myDataTable.Rows(0).Item(1) & "'," & 0 & "," & myDataTable.Rows(0).Item(3)
+                Dim myString2 As String = "?,?,?,?,?,?,0,?"
                 Dim newmyString As String = "Insert into tblTemp (shiftID,ppassword,Addtime,PCName,employee,logontime,loggedoff,duration) VALUES (" & myString2 & ")"
 
                 myoledbcommand.CommandText = newmyString
                 myoledbcommand.Parameters.Clear()
+                myoledbcommand.Parameters.AddWithValue("?", ModuleConn.int_ShiftID)
                 AddTextParameter(myoledbcommand, strPSWD)
+                myoledbcommand.Parameters.AddWithValue("?", myDataTable.Rows(0).Item(2))
                 AddTextParameter(myoledbcommand, strToPCName)
+                myoledbcommand.Parameters.AddWithValue("?", myDataTable.Rows(0).Item(7))
+                myoledbcommand.Parameters.AddWithValue("?", myDataTable.Rows(0).Item(1))
+                myoledbcommand.Parameters.AddWithValue("?", myDataTable.Rows(0).Item(3))
                 myoledbcommand.Connection = MyOleDbConnection1
                 myoledbcommand.ExecuteNonQuery()
                 myTransaction.Commit()
@@ -501,7 +506,7 @@ Partial Public Class clsMDBConn
 				Return True
 			End If
 		Catch ex As Exception
-			myOleDbDataAdapter.Dispose()
+			If myOleDbDataAdapter IsNot Nothing Then myOleDbDataAdapter.Dispose()
 			MyOleDbConnection1.Close()
 			Return True
 		End Try

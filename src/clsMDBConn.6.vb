@@ -32,7 +32,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             checkifUsernameandPCNameCoexistContract = True
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
         End Try
     End Function
@@ -64,7 +64,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             checkifPSWDandPCNameCoexistDebtor = True
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
         End Try
     End Function
@@ -93,7 +93,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             getDSSecContrID4romtblContractNames = dt
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
         End Try
     End Function
@@ -178,7 +178,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
             Return -1
         End Try
@@ -208,7 +208,7 @@ Partial Public Class clsMDBConn
                 Return False
             End If
         Catch ex As Exception
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
             Return False
         End Try
@@ -245,7 +245,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
             Return False
         End Try
@@ -337,7 +337,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             MsgBox(ex.Message & " getHighestShiftNo")
             getHighestShiftNo = -1
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
         End Try
     End Function
@@ -372,7 +372,7 @@ Partial Public Class clsMDBConn
         Catch ex As Exception
             MsgBox(ex.Message & " CheckStatusofLatestShift")
             CheckStatusofLatestShift = -1
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
         End Try
     End Function
@@ -424,7 +424,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             MsgBox(ex.Message & " CheckifUsernameexists")
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
             Return False
         End Try
@@ -461,7 +461,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
             Return False
         End Try
@@ -491,7 +491,7 @@ Partial Public Class clsMDBConn
                 Return False
             End If
         Catch ex As Exception
-            dba.Dispose()
+            If dba IsNot Nothing Then dba.Dispose()
             Me.MyOleDbConnection1.Close()
             Return False
         End Try

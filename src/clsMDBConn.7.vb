@@ -75,7 +75,7 @@ Partial Public Class clsMDBConn
             End If
 
         Catch ex As Exception
-            DataAdapt1.Dispose()
+            If DataAdapt1 IsNot Nothing Then DataAdapt1.Dispose()
             MyOleDbConnection1.Close()
             getPSWDserver = "-1"
         End Try
@@ -93,7 +93,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             savePSWDServer = True
         Catch ex As Exception
@@ -148,7 +148,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             AddnewEmployee = True
         Catch ex As Exception
@@ -200,7 +200,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             DeleteContractTimeCost = True
         Catch ex As Exception
@@ -227,7 +227,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             EditContractTimeandCost = True
         Catch ex As Exception
@@ -279,7 +279,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             DeleteProductsandPrices = True
         Catch ex As Exception
@@ -306,7 +306,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             AddnewProductsandPrices = True
         Catch ex As Exception
@@ -332,7 +332,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             EditProductsandPrices = True
         Catch ex As Exception
@@ -368,7 +368,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Open()
             Acctcommand.Connection = MyOleDbConnection1
             Acctcommand.ExecuteNonQuery()
-            MyOleDbConnection1.Dispose()
+            Acctcommand.Dispose()
             MyOleDbConnection1.Close()
             EditCompanyDetails = True
         Catch ex As Exception
@@ -606,7 +606,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             RefreshDebtorPSWDS = True
         Catch ex As Exception
-            trans.Rollback()
+            If trans IsNot Nothing Then trans.Rollback()
             MyOleDbConnection1.Close()
             RefreshDebtorPSWDS = False
             MsgBox(ex.Message)

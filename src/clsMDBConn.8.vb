@@ -226,7 +226,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return "-1"
         Catch ex As Exception
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return "-1"
         End Try
@@ -254,7 +254,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return False
         Catch ex As Exception
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return False
         End Try
@@ -287,7 +287,7 @@ Partial Public Class clsMDBConn
             Return "0"
         Catch ex As Exception
             MsgBox(ex.Message)
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return "0"
         End Try
@@ -318,7 +318,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return "0"
         Catch ex As Exception
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return "0"
         End Try
@@ -369,7 +369,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return CInt("0")
         Catch ex As Exception
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return CInt("0")
         End Try
@@ -486,7 +486,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return CInt("-1")
         Catch ex As Exception
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return CInt("-1")
         End Try
@@ -518,7 +518,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return "-1"
         Catch ex As Exception
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return "-1"
         End Try
@@ -547,7 +547,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
             Return -1
         Catch ex As Exception
-            MyAdapter.Dispose()
+            If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
             Return -1
         End Try

@@ -572,7 +572,7 @@ Partial Public Class clsMDBConn
                         MyOleDbConnection1.Close()
                         Return 1
                     Catch ex As Exception
-                        tx.Rollback()
+                        If tx IsNot Nothing Then tx.Rollback()
                         MyOleDbConnection1.Close()
                         MsgBox(ex.Message + " 20083", MsgBoxStyle.Critical)
                         Return (-1)
@@ -711,14 +711,14 @@ Partial Public Class clsMDBConn
 
             rrADD.ExecuteNonQuery()
             tx.Commit()
-            MyOleDbConnection1.Dispose()
+            rrADD.Dispose()
 
             MyOleDbConnection1.Close()
             Return True
         Catch ex As Exception
 
             tx.Rollback()
-            MyOleDbConnection1.Dispose()
+            rrADD.Dispose()
 
             MyOleDbConnection1.Close()
             MsgBox(ex.Message + " 9", MsgBoxStyle.Critical)

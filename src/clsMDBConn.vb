@@ -40,7 +40,7 @@ Partial Public Class clsMDBConn
             MyOleDbConnection1.Close()
         Catch ex As Exception
             logonn = "No,0"
-            Mydata1.Dispose()
+            If Mydata1 IsNot Nothing Then Mydata1.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -88,7 +88,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             logonnDebtor = "No,0"
-            Mydata1.Dispose()
+            If Mydata1 IsNot Nothing Then Mydata1.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -124,7 +124,7 @@ Partial Public Class clsMDBConn
                 checkifLogginisalaptop = False
             End If
         Catch ex As Exception
-            Mydata1.Dispose()
+            If Mydata1 IsNot Nothing Then Mydata1.Dispose()
             MyOleDbConnection1.Close()
             checkifLogginisalaptop = False
         End Try
@@ -179,7 +179,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             logonnContract = "WrongPSWD"
-            Mydata1.Dispose()
+            If Mydata1 IsNot Nothing Then Mydata1.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -322,7 +322,7 @@ Partial Public Class clsMDBConn
             data_klm.Dispose()
             MyOleDbConnection1.Close()
         Catch ex As Exception
-            data_klm.Dispose()
+            If data_klm IsNot Nothing Then data_klm.Dispose()
             MyOleDbConnection1.Close()
             TransferAddSecUpdatePCName = False
         End Try
@@ -492,7 +492,7 @@ Partial Public Class clsMDBConn
             End If
         Catch ex As Exception
             CheckAddTime = 0
-            Mydata_addtype.Dispose()
+            If Mydata_addtype IsNot Nothing Then Mydata_addtype.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -542,7 +542,7 @@ Partial Public Class clsMDBConn
             arr_addsecMB(0) = "0"
             arr_addsecMB(1) = "0"
             CheckAddTimeContract = arr_addsecMB
-            Mydata_addtypeC.Dispose()
+            If Mydata_addtypeC IsNot Nothing Then Mydata_addtypeC.Dispose()
             MyOleDbConnection1.Close()
         End Try
     End Function
@@ -639,7 +639,7 @@ Partial Public Class clsMDBConn
                 GetPCKnowingArrayPos = "-1"
             End If
         Catch ex As Exception
-            Mydata1.Dispose()
+            If Mydata1 IsNot Nothing Then Mydata1.Dispose()
             MyOleDbConnection1.Close()
 
             GetPCKnowingArrayPos = "-1"
@@ -675,7 +675,7 @@ Partial Public Class clsMDBConn
                 GetPCActivationstatusKnowingArrayPos = "-1"
             End If
         Catch ex As Exception
-            Mydata1.Dispose()
+            If Mydata1 IsNot Nothing Then Mydata1.Dispose()
             MyOleDbConnection1.Close()
             GetPCActivationstatusKnowingArrayPos = "-1"
         End Try

@@ -126,6 +126,23 @@ Public Class ContractTests
         Dim conn As New clsMDBConn
         Assert.NotEqual("", conn.getTopDatefromtblSales(int_ShiftID))
         Assert.Equal(2, conn.getDsSales.Tables(0).Select("ProductCatgry = 'Contract' and Amount = 50").Length)
+        ' A package with cents, sold where the decimal separator is a comma.
+        Dim culture As Globalization.CultureInfo = Nothing
+        Ui.Run(Sub()
+                   Call (New clsMDBConn).AddnewContracttimeandcost("1 hour", "3600", "1", "12.5", "Contract", "Admin", int_ShiftID, "0")
+                   culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+               End Sub)
+        Try
+            Contracts(Sub(f)
+                          f.cboPackages.SelectedIndex = f.cboPackages.FindStringExact("1 hour")
+                          f.btnSell.PerformClick()
+                          intPurchases = CType(f.DataGrid2.DataSource, DataView).Count
+                      End Sub)
+        Finally
+            Ui.Run(Sub() Threading.Thread.CurrentThread.CurrentCulture = culture)
+        End Try
+        Assert.Equal(3, intPurchases)
     End Sub
 
     <Fact>

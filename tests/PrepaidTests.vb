@@ -101,6 +101,7 @@ Public Class PrepaidTests
         Dim pswd2 As String = NewSession()
         Assert.Equal(1, New clsMDBConn().CheckIFAcctISLoggedOff(pswd))
         Assert.NotEqual(pswd, pswd2)
+        Assert.NotInRange(CLng(pswd2) - CLng(pswd), 1L, 2L)
         Request(pswd2 & ",PC01" & "01dzin")
         NewSession()
         Assert.Equal("Prepaid PC01 will be logged off. Proceed?", Ui.Messages.Last())
@@ -159,6 +160,7 @@ Public Class PrepaidTests
     <Fact>
     Public Sub TransferMovesSessionToTheChosenPC()
         Start(licenced:=True)
+        g_str_employee = "Sam O'Neil"
         Ui.Run(Sub() Assert.True(New clsMDBConn().updatePCNameandPosition("PC02", "12", "btn12", 1, 0, "127.0.0.1")))
         Dim pswd As String = NewSession()
         Assert.Equal("Yes,3600", Request(pswd & ",PC01" & "01dzin"))

@@ -57,8 +57,10 @@ Namespace Global.System.Data.OleDb
             sqlite = Nothing
         End Sub
 
+        ''' <summary>Closes and, as Jet's provider does, clears the connection string: a later Open fails.</summary>
         Public Sub Dispose() Implements IDisposable.Dispose
             Close()
+            ConnectionString = ""
         End Sub
 
         Public Function BeginTransaction() As OleDbTransaction
