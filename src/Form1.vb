@@ -218,7 +218,7 @@ Public Class Form1
         End Try
         Try
             ' GetStream throws InvalidOperationException when Connect failed above. The Catch
-            ' below absorbs it, so nothing is sent and nothing is reported.
+            ' below absorbs it and closes the client, so nothing is sent and nothing is reported.
             Dim stream As NetworkStream = sendclient.GetStream() 'get serverstream for reading and writing
             Dim clientwriter As New BinaryWriter(stream) 'creates BinaryWriter for writing
             Dim message As String = "LogOff01noah"
@@ -230,6 +230,7 @@ Public Class Form1
             stream.Close()
             sendclient.Close()
         Catch
+            sendclient.Close()
         End Try
     End Sub
 
@@ -305,7 +306,6 @@ Public Class Form1
             RdoCharge.Visible = True
             RdoExtendtime.Text = "Extend session/Log off"
             RdoLogOff.Visible = False
-            MsgBox("hi")
             If RdoCharge.Checked = True Then
                 groupbox1.Visible = False
             End If

@@ -8,6 +8,8 @@ Public Class MDIForm
     Private Listener As System.Net.Sockets.TcpListener
     Private StopListener As Boolean
     Private ActiveThreads, ThreadIndex As Integer
+    Private RequestLock As New Object
+    Private ActiveThreadsLock As New Object
     Public mycaller As frmLogin
     Dim myarray As Array
     Dim trd As Threading.Thread
@@ -148,7 +150,7 @@ Public Class MDIForm
                     int_length = strtemp.Length
 
                     If bl_addTime Then
-                        SyncLock (mycurrentthread)
+                        SyncLock (RequestLock)
                             int_oscillator = CType(strtemp.Substring(int_length - 2), Integer)
                             strtemp = strtemp.Remove(int_length - 2, 2)
 
@@ -372,6 +374,7 @@ Public Class MDIForm
                                 strtemp2 = (myclsMDBConn.logonnContract(strpswd, strIDD))
                                 If myclsMDBConn.checkifPCExistsInTblPCS(stremployee) = False Then
                                     myWriter.Write("NoPC,0")
+                                    Exit Do
                                 ElseIf UCase(strtemp2.Substring(0, 3)) = "YES" Then
 
                                     'Correct username and password entered
@@ -556,7 +559,7 @@ Public Class MDIForm
                     End If
                     Exit Do
                 Loop
-                SyncLock (mycurrentthread)
+                SyncLock (ActiveThreadsLock)
                     ActiveThreads = ActiveThreads - 1
                 End SyncLock
                 myWriter.Close()
@@ -571,7 +574,7 @@ Public Class MDIForm
                     clientSocket.Close()
                 Catch
                 End Try
-                Continue Do
+                If Not StopListener Then Continue Do
             End Try
             Exit Do
         Loop
@@ -587,7 +590,7 @@ Public Class MDIForm
         Dim myThreadDelegate As New System.Threading.ThreadStart(AddressOf ProcessRequest)
         Dim myThread As New System.Threading.Thread(myThreadDelegate)
         myThread.Start()
-        SyncLock (myThread)
+        SyncLock (ActiveThreadsLock)
             ActiveThreads = ActiveThreads + 1
         End SyncLock
 
@@ -601,8 +604,9 @@ Public Class MDIForm
 
     Private Sub MDIForm_close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Try
+            StopListener = True
             Listener.Stop()
-            End        'terminates application
+            If Not mycaller.Visible Then End 'terminates application, unless the shift ended and the login shows again
             Me.Dispose()
         Catch
             End        'terminates application
@@ -673,12 +677,17 @@ Public Class MDIForm
             iNetworkStream.Close()
             mytcpclient.Close()
         Catch
+            mytcpclient.Close()
         End Try
 
     End Sub
     Public Sub Writeonbox(ByVal strPCName As String, ByVal intusedTime As Integer, ByVal dblBytes As Double, ByVal strType As String, ByVal strColour As System.Drawing.Color, ByVal intSource As Integer, ByVal strPSWDD As String, ByVal dbl_Cost As Double, ByVal dbl_MBCost As Double)
         Dim cmdstring As String
         Try
+            If Me.InvokeRequired Then
+                Me.Invoke(New MethodInvoker(Sub() Writeonbox(strPCName, intusedTime, dblBytes, strType, strColour, intSource, strPSWDD, dbl_Cost, dbl_MBCost)))
+                Exit Sub
+            End If
             Dim clsmcachebox As New clsMDBConn
             cmdstring = clsmcachebox.getCmndBox(strPCName)
 
@@ -996,6 +1005,10 @@ Public Class MDIForm
     Public Sub Writeonbox2(ByVal strPCName As String, ByVal strColour As System.Drawing.Color)
         Dim cmdstring As String
         Try
+            If Me.InvokeRequired Then
+                Me.Invoke(New MethodInvoker(Sub() Writeonbox2(strPCName, strColour)))
+                Exit Sub
+            End If
             Dim clsmcachebox As New clsMDBConn
             cmdstring = clsmcachebox.getCmndBox(strPCName)
 
@@ -1166,8 +1179,9 @@ Public Class MDIForm
             MenuItem3.Visible = False
             MenuItem18.Visible = False
             MenuItem8.Visible = False
-            Me.Close()
             mycaller.setVisible()
+            Me.Close()
+            Exit Sub
 
         Else
             MenuItem13.Visible = False

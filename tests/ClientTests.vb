@@ -10,22 +10,28 @@ Public Class ClientTests
 
     ' One request as the client sends it; returns the first reply, or "" when there is none. It
     ' reads on until the server closes the connection, so the server's work is done on return.
+    ' Meanwhile a box changed off the UI thread throws, as under the .NET debugger.
     Private Shared Function Send(ByVal message As String) As String
-        Using client As New TcpClient("127.0.0.1", 27923)
-            client.ReceiveTimeout = 20000
-            Dim writer As New BinaryWriter(client.GetStream())
-            Dim reader As New BinaryReader(client.GetStream())
-            writer.Write(message)
-            Dim reply As String = ""
-            Try
-                reply = reader.ReadString()
-                Do
-                    reader.ReadString()
-                Loop
-            Catch ex As EndOfStreamException
-            End Try
-            Return reply
-        End Using
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            Using client As New TcpClient("127.0.0.1", 27923)
+                client.ReceiveTimeout = 20000
+                Dim writer As New BinaryWriter(client.GetStream())
+                Dim reader As New BinaryReader(client.GetStream())
+                writer.Write(message)
+                Dim reply As String = ""
+                Try
+                    reply = reader.ReadString()
+                    Do
+                        reader.ReadString()
+                    Loop
+                Catch ex As EndOfStreamException
+                End Try
+                Return reply
+            End Using
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = False
+        End Try
     End Function
 
     ' The commands that reach a client PC at 127.0.0.1 while the action runs on the UI thread.

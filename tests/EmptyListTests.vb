@@ -64,18 +64,19 @@ Public Class EmptyListTests
                    Dim main As MDIForm = Ui.Main()
                    Dim conn As New clsMDBConn
                    main.MenuItem13.PerformClick()
-                   ' Ending the shift closes the main window, which ends the program: keep it open.
-                   Dim keepOpen As FormClosingEventHandler = Sub(s, e) e.Cancel = True
-                   AddHandler main.FormClosing, keepOpen
+                   ' Closed with the login hidden, the main window would end the program and this run.
+                   AddHandler main.FormClosing, Sub(s, e) e.Cancel = Not ModuleConn.frmLogin.Visible
                    ' A click on End the shift moves the focus there first.
                    Ui.OnDialog(Of frmEndShift)(Sub(f)
                                                    f.btnEndShift.Focus()
                                                    f.btnEndShift.PerformClick()
                                                End Sub)
                    main.MenuItem3.PerformClick()
-                   RemoveHandler main.FormClosing, keepOpen
-                   ModuleConn.frmLogin.Hide()
+                   ' The main window closes and the login shows again for the next operator.
+                   Assert.True(main.IsDisposed)
+                   Assert.True(ModuleConn.frmLogin.Visible)
                    Assert.Equal(1, conn.CheckStatusofLatestShift())
+                   Assert.EndsWith("No current shift - Admin", Ui.Main().Text)
                End Sub)
         Assert.Equal({"Are you sure you wan't to start a new shift?"}, Ui.Messages.ToArray())
     End Sub

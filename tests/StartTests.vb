@@ -108,7 +108,7 @@ Public Class StartTests
 
                    conn.updatePCNameandPosition("PC01", "11", "btn11", 1, 0, "127.0.0.1")
                    conn.CreateNewSessionDebtor("Jane", "PC01", 1, int_ShiftID, 0, 0, "Admin")
-                   ' Ending the shift closes the main window, which ends the program: keep it open.
+                   ' Ending the shift closes the main window and shows the login again: keep the window open.
                    Dim keepOpen As FormClosingEventHandler = Sub(s, e) e.Cancel = True
                    AddHandler main.FormClosing, keepOpen
                    Ui.OnDialog(Of frmEndShift)(Sub(f) f.btnEndShift.PerformClick())

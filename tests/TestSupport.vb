@@ -169,10 +169,10 @@ Public Module Ui
 
     ''' <summary>
     ''' The one main window of the test run, opened by logging in as Admin (its constructor takes the
-    ''' port and a named mutex).
+    ''' port and a named mutex), and again once ending a shift has closed it.
     ''' </summary>
     Public Function Main() As MDIForm
-        If theMain Is Nothing Then
+        If theMain Is Nothing OrElse theMain.IsDisposed Then
             ModuleConn.frmLogin.Show()
             ModuleConn.frmLogin.txtUsername.Text = "Admin" : ModuleConn.frmLogin.txtPassword.Text = "admin"
             ModuleConn.frmLogin.btnLogin.PerformClick()
