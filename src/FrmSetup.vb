@@ -29,7 +29,7 @@ Public Class FrmSetup
     ''' without writing anything.
     ''' </summary>
     Public Sub save()
-        If txtPCName.Text = "" Then
+        If Trim(txtPCName.Text) = "" Then
             MsgBox("PC name required!", MsgBoxStyle.Critical)
             Me.txtPCName.Focus()
             Exit Sub

@@ -108,8 +108,8 @@ Public Class FrmUnpaidAcctsPC
             .Width = 150
             .Alignment = HorizontalAlignment.Right
             .NullText = ""
-            ' hh is a 12-hour clock with no AM/PM marker, so 14:05 shows as 02:05.
-            .Format = "ddd, dd-MMM-yy hh:mm"
+            ' HH is the 24-hour clock, so 14:05 shows as 14:05.
+            .Format = "ddd, dd-MMM-yy HH:mm"
         End With
 
         With tbCusname

@@ -95,8 +95,8 @@ Public Class frmAllunpaidaccts
             .Width = 130
             .Alignment = HorizontalAlignment.Right
             .NullText = ""
-            ' hh is a 12-hour clock with no AM/PM marker, so 02:30 and 14:30 display the same.
-            .Format = "ddd, dd-MMM-yy hh:mm"
+            ' HH is the 24-hour clock, so 02:30 and 14:30 display apart.
+            .Format = "ddd, dd-MMM-yy HH:mm"
         End With
 
         With tsc8

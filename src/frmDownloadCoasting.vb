@@ -117,6 +117,6 @@ Public Class frmDownloadCoasting
     Private Sub btnCalculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculate.Click
         ' Val reads only leading digits, so empty or non-numeric boxes count as 0 rather than
         ' raising an error.
-        lblcalculatedcost.Text = Format(CalculatebandwithCost(Val(txtTimeSpentbycustomer.Text), Val(txttotalMBDownloaded.Text), Val(txtMinutes.Text), Val(txtMB.Text), Val(txtCostperMB.Text)), "0#.00")
+        lblcalculatedcost.Text = Format(CalculatebandwithCost(Val(txtTimeSpentbycustomer.Text), Val(txttotalMBDownloaded.Text), Val(txtMinutes.Text), Val(txtMB.Text), Val(txtCostperMB.Text)), "#0.00")
     End Sub
 End Class

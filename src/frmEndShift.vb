@@ -27,7 +27,7 @@ Public Class frmEndShift
             ' The connection stays open for the life of the form and is used by
             ' EndShiftTransaction.
             Me.MyOleDbConnection1.Open()
-        Catch exs As ApplicationException
+        Catch exs As Exception
             MsgBox("EvlaTra won't start. EvlaTra.mdb must be configured correctly!", MsgBoxStyle.Critical)
             MsgBox(exs.Message)
             End
@@ -132,7 +132,7 @@ Public Class frmEndShift
             .Width = 130
             .Alignment = HorizontalAlignment.Left
             .NullText = ""
-            .Format = "ddd, dd-MMM-yy hh:mm"
+            .Format = "ddd, dd-MMM-yy HH:mm"
             .ReadOnly = True
         End With
         With MyDGrid_TxtCol8

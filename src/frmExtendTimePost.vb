@@ -119,8 +119,8 @@ Public Class frmExtendTimePost
             .Width = 130
             .Alignment = HorizontalAlignment.Left
             .NullText = ""
-            ' hh is the 12-hour clock, and no AM/PM marker is shown.
-            .Format = "ddd, dd-MMM-yy hh:mm"
+            ' HH is the 24-hour clock.
+            .Format = "ddd, dd-MMM-yy HH:mm"
         End With
         With dtcID
             .MappingName = "ID"
@@ -190,7 +190,7 @@ Public Class frmExtendTimePost
     ''' stored name.
     ''' </summary>
     Private Sub DataGrid1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.CurrentCellChanged
-        txtCustName.Text = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 7)
+        txtCustName.Text = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 7) & ""
     End Sub
     ''' <summary>
     ''' Saves the name against the row's ID, then sets the PC box to three lines (PC name,
@@ -208,6 +208,8 @@ Public Class frmExtendTimePost
             '--Modify Database
             blnEditCustomer = cDbaseconn.EditDebtor(txtCustName.Text, _
                                             DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 9), 0, 0)
+            ' EditDebtor has shown its failure; the session is not extended.
+            If blnEditCustomer = False Then Exit Sub
             '--Extend Session
             ModuleConn.btn.Text = DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 0) & Chr(10) & "Ready2continue" & Chr(10) & "PSWD:" & DataGrid1.Item(DataGrid1.CurrentCell.RowNumber, 1)
             ModuleConn.btn.BackColor = Color.MediumSeaGreen

@@ -62,7 +62,7 @@ Public Class frmLoginLogoff
         ' The text is converted to a Date implicitly, so it must parse under the current culture
         ' or this line throws.
         defaultlogontime = tempstring
-        lbloriglogontime.Text = defaultlogontime.ToString("ddd dd MMM yyyy hh:mm ss")
+        lbloriglogontime.Text = defaultlogontime.ToString("ddd dd MMM yyyy HH:mm ss")
 
         mytbl = myconn.getTbltimeCost()
 

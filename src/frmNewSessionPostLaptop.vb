@@ -7,6 +7,7 @@ Option Explicit On
 Public Class frmNewSessionPostLaptop
     Dim strPCName As String
     Dim strButtonnumber As String
+    Dim blnSessionSaved As Boolean
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Dim ok As Boolean
         Dim okPC As Boolean
@@ -21,12 +22,13 @@ Public Class frmNewSessionPostLaptop
             Dim pcheck As ClsGeneral = New ClsGeneral()
             ' lblPswd holds the ID generated on load. It is saved with the session and then linked
             ' to the laptop's button number.
-            ok = connPB.CreateNewSessionDebtorLaptop(txtCustName.Text, lblPCName.Text, lblPswd.Text, int_ShiftID, 0, 0, g_str_employee, g_int_15mincounter)
+            ok = blnSessionSaved OrElse connPB.CreateNewSessionDebtorLaptop(txtCustName.Text, lblPCName.Text, lblPswd.Text, int_ShiftID, 0, 0, g_str_employee, g_int_15mincounter)
+            blnSessionSaved = ok
             If ok Then
                 'Update Laptop PC ID
                 okPC = connPB.InsertLaptopIDinTblPCs(lblPswd.Text, strButtonnumber)
                 ' If linking fails, the handler returns with the form open and the button
-                ' unchanged, though the session record is already saved.
+                ' unchanged, though the session record is already saved; OK again only links it.
                 If okPC = False Then
                     Exit Sub
                 End If

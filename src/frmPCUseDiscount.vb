@@ -12,6 +12,9 @@ Public Class frmPCUseDiscount
         ElseIf Not IsNumeric(txtDiscount.Text) Then
             MsgBox("Discount must be numeric!", MsgBoxStyle.Critical)
             txtDiscount.Focus()
+        ElseIf Val(txtDiscount.Text) < 0 Then
+            MsgBox("Discount cannot be negative!", MsgBoxStyle.Critical)
+            txtDiscount.Focus()
         ElseIf Val(txtDiscount.Text) > Val(lblCostbeforediscount.Text) Then
             MsgBox("Discount cannot be greater than cost before discount!", MsgBoxStyle.Critical)
             txtDiscount.Focus()

@@ -35,7 +35,7 @@ Public Class frmSellDebtor
             ";Jet OLEDB:Database Locking Mode=1;Jet OLEDB:Global Partial Bulk Ops=2;Jet OLEDB:Global Bulk Transactions=1;Jet OLEDB:New Database Password="""";Jet OLEDB:Create System Database=False;Jet OLEDB:En" & _
             "crypt Database=False;Jet OLEDB:Don't Copy Locale on Compact=False;Jet OLEDB:Compact Without Replica Repair=False;Jet OLEDB:SFP=False"
             Me.MyOleDbConnection1.Open()
-        Catch myException As ApplicationException
+        Catch myException As Exception
             MsgBox("EvlaTra won't start. EvlaTra.mdb must be configured correctly!", MsgBoxStyle.Critical)
             MsgBox(myException.Message)
             End
@@ -44,6 +44,10 @@ Public Class frmSellDebtor
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
+    End Sub
+
+    Private Sub frmSellDebtor_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Me.MyOleDbConnection1.Close()
     End Sub
     Sub fillcombo()
         'fills combobox with products ,prices and category
@@ -270,7 +274,7 @@ Public Class frmSellDebtor
     Private Sub txtQty_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtQty.KeyDown
         Select Case e.KeyData
             Case Keys.Enter
-                save()
+                SaveOperation()
 
             Case Keys.Escape
                 Me.Close()
@@ -514,7 +518,7 @@ Public Class frmSellDebtor
 
         ' rs holds 0 created date, 1 time used, 2 cost before discount, 3 discount, 4 comment, 5
         ' bandwidth cost.
-        GroupBox1.Text = "PC Use       (Account created on:" & Format(CDate(rs(0)), "ddd, dd-MMM-yy hh:mm ss") & ")       (Time used:" & str_PCUSETIME & ")"
+        GroupBox1.Text = "PC Use       (Account created on:" & Format(CDate(rs(0)), "ddd, dd-MMM-yy HH:mm ss") & ")       (Time used:" & str_PCUSETIME & ")"
         txtCommentPC.Text = rs.GetValue(4)
 
         lblCostbeforediscount.Text = Format(Val(rs.GetValue(2)), "#0.00")

@@ -295,6 +295,48 @@ Public Class PostpaidTests
     End Sub
 
     <Fact>
+    Public Sub EnterInTheQuantityBoxAsksTheReasonForADiscountAsSaveDoes()
+        Ui.Reset()
+        Ui.Run(Sub()
+                   Dim f As Form1 = Prepare()
+                   UsedSession(f)
+                   EditCost(f, Sub(d)
+                                   d.CombProductName.SelectedIndex = 0
+                                   d.txtDisc.Text = "2"
+                                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.txtQty, {New KeyEventArgs(Keys.Enter)})
+                               End Sub)
+                   Assert.Equal({"Reason for discount required!"}, Ui.Messages.ToArray())
+                   Assert.Equal(0, Rows("select * from tblTempDebtorSales").Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LogoffOrExtendShowsAnOlderSessionWithNoCustomerName()
+        Ui.Reset()
+        Dim f As Form1 = Nothing
+        Ui.Run(Sub()
+                   f = Prepare()
+                   Dim db As New clsMDBConn
+                   db.CreateNewSessionDebtor("Ann", "PC1", 5, int_ShiftID, -1, 0, "Admin")
+                   Using conn As New SqliteConnection("Data Source=" & Path.Combine(Application.StartupPath, "database.mdb"))
+                       conn.Open()
+                       Using blank As New SqliteCommand("update tblTempDebtors set CustomerName = null", conn)
+                           blank.ExecuteNonQuery()
+                       End Using
+                   End Using
+                   db.CreateNewSessionDebtor("Bob", "PC1", 6, int_ShiftID, 0, 0, "Admin")
+               End Sub)
+        Dim names As New List(Of String)
+        ' The newest session is first; the second row is the one with no name.
+        Ui.Dialog(Of frmExtendTimePost)(Sub() ClickBox(f, f.RdoLogOff, f.btn11), Sub(d)
+                                                                                     names.Add(d.txtCustName.Text)
+                                                                                     d.DataGrid1.CurrentRowIndex = 1
+                                                                                     names.Add(d.txtCustName.Text)
+                                                                                 End Sub)
+        Assert.Equal({"Bob", ""}, names)
+    End Sub
+
+    <Fact>
     Public Sub EnterOnASelectedRowOfTheUnprocessedListOpensProcessPayment()
         Ui.Reset()
         Ui.Run(Sub()

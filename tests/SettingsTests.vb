@@ -214,7 +214,7 @@ Public Class SettingsTests
                 f.txtTimeSpentbycustomer.Text = "97"
                 f.txttotalMBDownloaded.Text = "95.3"
                 f.btnCalculate.PerformClick()
-                Assert.Equal("08.00", f.lblcalculatedcost.Text)
+                Assert.Equal("8.00", f.lblcalculatedcost.Text)
                 Assert.Equal("16", f.txtExcessMBtochargefor.Text)
             End Sub)
     End Sub

@@ -139,6 +139,39 @@ Public Class StartTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' End current shift and the payment form open their own connection. With database.mdb a
+    ''' folder, each shows its message and ends the program; so each is opened in a second run of
+    ''' this test, named by EVDAREX_OPEN, which prints the messages it was shown as it ends.
+    ''' </summary>
+    <Fact>
+    Public Sub AFormThatCannotOpenTheDatabaseShowsItsMessageAndEnds()
+        Dim formName As String = Environment.GetEnvironmentVariable("EVDAREX_OPEN")
+        If formName IsNot Nothing Then
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e) Console.WriteLine("Messages: " & String.Join(" | ", Ui.Messages))
+            Ui.Run(Sub() Activator.CreateInstance(GetType(frmEndShift).Assembly.GetType("EvdaRex." & formName)))
+            Return
+        End If
+        Dim database As String = IO.Path.Combine(Application.StartupPath, "database.mdb")
+        For Each formName In {"frmEndShift", "frmSellDebtor"}
+            Dim output As String
+            IO.File.Delete(database)
+            IO.Directory.CreateDirectory(database)
+            Try
+                Dim run As New Diagnostics.ProcessStartInfo("mono", "xunit.console.exe EvdaRex.Tests.dll -noappdomain -method EvdaRex.Tests.StartTests.AFormThatCannotOpenTheDatabaseShowsItsMessageAndEnds") With {
+                    .WorkingDirectory = Application.StartupPath, .UseShellExecute = False, .RedirectStandardOutput = True}
+                run.EnvironmentVariables("EVDAREX_OPEN") = formName
+                Using child As Diagnostics.Process = Diagnostics.Process.Start(run)
+                    output = child.StandardOutput.ReadToEnd()
+                    child.WaitForExit()
+                End Using
+            Finally
+                IO.Directory.Delete(database, True)
+            End Try
+            Assert.Contains("Messages: EvlaTra won't start. EvlaTra.mdb must be configured correctly! | ", output)
+        Next
+    End Sub
+
     <Fact>
     Public Sub ShiftHistoryListsTheShifts()
         Ui.Reset()
