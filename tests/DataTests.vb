@@ -77,6 +77,9 @@ Public Class DataTests
                    Assert.True(conn.DeleteContractTimeCost(id))
                    Assert.True(conn.EditCompanyDetails("Cafe", "", "", "", "", "", "", "", "", "Admin"))
                    Assert.Equal("Cafe", conn.getCompanyDetails()(0))
+                   Assert.True(conn.AddnewContract("Ann", "Dube", "ann", "", "1", "Admin", "pw", "0", "", "", ""))
+                   id = CStr(conn.getDSContractNames.Tables(0).Rows(0)("ID"))
+                   Assert.True(conn.RemoveMB(CInt(id), "Removing of MB", 0, 0, 0, "Admin", "ann", -1, 0))
                    Assert.Equal(0, conn.getDSContracttimeandCost.Tables(0).Rows.Count)
                End Sub)
     End Sub
