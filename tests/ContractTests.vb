@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Net.Sockets
 
 ''' <summary>
-''' Contracts (issue 8): the contracts window behind Form1's Contracts button, the balances report
+''' Contracts: the contracts window behind Form1's Contracts button, the balances report
 ''' of Reports > Contract balances report, a contract's logon from a client PC (request 8) and its
 ''' log-off from the box.
 ''' </summary>

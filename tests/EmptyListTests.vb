@@ -1,5 +1,5 @@
 ''' <summary>
-''' Windows whose lists are empty on a fresh database (issue 17): Mono's DataGrid must survive an
+''' Windows whose lists are empty on a fresh database: Mono's DataGrid must survive an
 ''' empty list getting the focus and losing it, and End current shift with no sessions still ends
 ''' the shift.
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Issue 10: Form1's Print control button opens FrmPrintControl over the print queue of the
+''' Form1's Print control button opens FrmPrintControl over the print queue of the
 ''' printers under print control (the WMI stand-in keeps a job as a file in the printer's folder).
 ''' </summary>
 Public Class PrintControlTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 5: the settings and staff windows, opened from MDIForm's menus, each driven through its
+''' The settings and staff windows, opened from MDIForm's menus, each driven through its
 ''' own handlers on a fresh database and read back through the data calls the other screens use.
 ''' </summary>
 Public Class SettingsTests
