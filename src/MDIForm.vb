@@ -39,7 +39,7 @@ Public Class MDIForm
         'register program with registry so that it runs at every startup
 
         Try
-            Dim regy As Boolean = WriteToRegistry(RegistryHive.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Run", "RunEvdaRex ", Application.StartupPath & "\Run EvdaRex.exe")
+            WriteToRegistry(RegistryHive.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Run", "RunEvdaRex ", Application.StartupPath & "\Run EvdaRex.exe")
         Catch
         End Try
     End Sub
@@ -120,13 +120,11 @@ Public Class MDIForm
         Dim strpswd, strOldPswd, strreturnSERversion, strnewpswd As String
         Dim bl_addTime As Boolean = False
         Dim strModuleNoAndComIDs As String
-        Dim mycurrentthread As Threading.Thread
 
 
         Do
             ' Accept the connection request
             Try
-                mycurrentthread = System.Threading.Thread.CurrentThread
 
                 clientSocket = Listener.AcceptSocket   ' Used to accept a connection request
                 iNetworkS = New System.Net.Sockets.NetworkStream(clientSocket)
