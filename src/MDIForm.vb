@@ -693,305 +693,305 @@ Public Class MDIForm
                 Case "btn11"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn11.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn11.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn11.BackColor = strColour
                     End If
 
                 Case "btn12"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn12.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn12.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn12.BackColor = strColour
                     End If
                 Case "btn13"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn13.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn13.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn13.BackColor = strColour
                     End If
                 Case "btn14"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn14.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn14.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn14.BackColor = strColour
                     End If
                 Case "btn15"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn15.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn15.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn15.BackColor = strColour
                     End If
                 Case "btn21"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn21.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn21.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn21.BackColor = strColour
                     End If
 
                 Case "btn22"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn22.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn22.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn22.BackColor = strColour
                     End If
 
                 Case "btn23"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn23.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn23.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn23.BackColor = strColour
                     End If
                 Case "btn24"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn24.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn24.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn24.BackColor = strColour
                     End If
                 Case "btn25"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn25.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn25.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn25.BackColor = strColour
                     End If
                 Case "btn31"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn31.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn31.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn31.BackColor = strColour
                     End If
                 Case "btn32"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn32.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn32.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn32.BackColor = strColour
                     End If
                 Case "btn33"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn33.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn33.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn33.BackColor = strColour
                     End If
                 Case "btn34"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn34.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn34.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn34.BackColor = strColour
                     End If
                 Case "btn35"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
 
                         frm1.btn35.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn35.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn35.BackColor = strColour
                     End If
                 Case "btn41"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn41.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn41.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn41.BackColor = strColour
                     End If
                 Case "btn42"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn42.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn42.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn42.BackColor = strColour
                     End If
                 Case "btn43"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn43.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn43.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn43.BackColor = strColour
                     End If
                 Case "btn44"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn44.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn44.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn44.BackColor = strColour
                     End If
                 Case "btn45"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn45.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn45.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn45.BackColor = strColour
                     End If
             End Select
