@@ -102,7 +102,7 @@ Public Class MDIForm
         Dim myWriter As System.IO.BinaryWriter
         Dim int_oscillator, int_id, int_mintocomparewith, int_redundantMin, int_length As Integer
         Dim int_pswdLen As Integer
-        Dim stremployee As String
+        Dim strPCName As String
         Dim myclsMDBConn As New clsMDBConn
         Dim ActionSuccess As Boolean = False
         Dim blnResult As Boolean
@@ -156,13 +156,13 @@ Public Class MDIForm
                                 'A client computer with a valid client number is requesting to logon with the
                                 'password specified in phrase
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
-                                stremployee = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                strtemp2 = (myclsMDBConn.logonn(strpswd, stremployee))
+                                strPCName = strtemp.Substring(strtemp.IndexOf(",") + 1)
+                                strtemp2 = (myclsMDBConn.logonn(strpswd, strPCName))
                                 If UCase(strtemp2.Substring(0, 3)) = "YES" Then
                                     'Correct password entered
                                     ActionSuccess = myclsMDBConn.AddTime(strpswd, 0)
-                                    myclsMDBConn.MakePCBusy(stremployee, -1)
-                                    myclsMDBConn.UploadtimeInTemp(strpswd, CType(strtemp2.Substring(strtemp2.IndexOf(",") + 1), Integer), stremployee)
+                                    myclsMDBConn.MakePCBusy(strPCName, -1)
+                                    myclsMDBConn.UploadtimeInTemp(strpswd, CType(strtemp2.Substring(strtemp2.IndexOf(",") + 1), Integer), strPCName)
                                 End If
                                 If ActionSuccess Then
                                     myWriter.Write(strtemp2)
@@ -175,9 +175,9 @@ Public Class MDIForm
                                 'specified rate depending on their needs
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 int_redundantMin = CType(strtemp.Substring(strtemp.IndexOf(",") + 1), Integer)
-                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, stremployee)
+                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, strPCName)
                                 'The clientapplication needs to know if the password is correct so that it can start
                                 'posting the used time
                                 If Not (myclsMDBConn.CheckAddTime(strpswd) = False) Then
@@ -185,14 +185,14 @@ Public Class MDIForm
                                     myWriter.Write(strtemp5)
                                 ElseIf myclsMDBConn.CheckIFAcctISLoggedOff(strpswd) = 1 Then
                                     myWriter.Write("LLogoff,LLogoff")
-                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistPrepaid(strpswd, stremployee) = False Then
+                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistPrepaid(strpswd, strPCName) = False Then
                                     myWriter.Write("LLogoff,LLogoff")
                                 Else
 
                                     ' No time to add yet, return "DontAddtime,XX"
                                     myWriter.Write("DontAddtime,XX")
 
-                                    myclsMDBConn.MakePCBusy(stremployee, -1)
+                                    myclsMDBConn.MakePCBusy(strPCName, -1)
                                 End If
 
                                 Exit Do
@@ -213,31 +213,31 @@ Public Class MDIForm
 
                                 'Used to update the 'Used' field in the database for Prepaid PC's
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
 
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 int_redundantMin = CType(strtemp.Substring(strtemp.IndexOf(",") + 1), Integer)
 
-                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, stremployee)
+                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, strPCName)
 
                                 'Uploading pc is now available for other clients
-                                myclsMDBConn.MakePCBusy(stremployee, 0)
+                                myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                 'Setting the timestart and timestop for the triggered-off account not equal!
-                                myclsMDBConn.Loggoffindatabase(strpswd, stremployee)
+                                myclsMDBConn.Loggoffindatabase(strpswd, strPCName)
                                 Exit Do
                             ElseIf int_oscillator = 5 Then
 
                                 'Debtor login
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
-                                strtemp2 = (myclsMDBConn.logonnDebtor(strpswd, stremployee))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strtemp2 = (myclsMDBConn.logonnDebtor(strpswd, strPCName))
                                 If UCase(strtemp2.Substring(0, 3)) = "YES" Then
                                     'Correct password entered
                                     ActionSuccess = myclsMDBConn.SetLoggedOffInTempDebtor(strpswd, 0)
-                                    myclsMDBConn.MakePCBusyB(stremployee, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
+                                    myclsMDBConn.MakePCBusyB(strPCName, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
 
                                 End If
                                 If ActionSuccess Then
@@ -270,7 +270,7 @@ Public Class MDIForm
                                     strtemp3 = strtemp3.Substring(strtemp3.IndexOf(",") + 1)
                                     dblBytes = CType(strtemp3.Substring(0, strtemp3.IndexOf(",")), Double)
 
-                                    Writeonbox(stremployee, int_redundantMin, dblBytes, "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, 0, 0)
+                                    Writeonbox(strPCName, int_redundantMin, dblBytes, "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, 0, 0)
                                 Else
                                     myWriter.Write("No,0")
                                 End If
@@ -284,7 +284,7 @@ Public Class MDIForm
 
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 int_redundantMin = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
@@ -297,19 +297,19 @@ Public Class MDIForm
                                 dblCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 dblMBCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
-                                Writeonbox(stremployee, int_redundantMin, CType(Format(dblBytes, "#0.00"), Double), "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, dblCost, dblMBCost)
-                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, stremployee, dblBytes, int_mintocomparewith, int_id, dblMBCost)
+                                Writeonbox(strPCName, int_redundantMin, CType(Format(dblBytes, "#0.00"), Double), "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, dblCost, dblMBCost)
+                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_mintocomparewith, int_id, dblMBCost)
 
                                 If myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd) = 1 Then
                                     myWriter.Write("LLogoff,LLogoff")
-                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistDebtor(strpswd, stremployee) = False Then
+                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistDebtor(strpswd, strPCName) = False Then
                                     myWriter.Write("LLogoff,LLogoff")
                                 Else
 
                                     ' No time to add yet, return "DontAddtime,XX"
                                     myWriter.Write("DontAddtime,XX")
 
-                                    myclsMDBConn.MakePCBusy(stremployee, -1)
+                                    myclsMDBConn.MakePCBusy(strPCName, -1)
                                 End If
 
                                 Exit Do
@@ -317,7 +317,7 @@ Public Class MDIForm
                             ElseIf int_oscillator = 7 Then
                                 'Debtor logff
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 int_pswdLen = myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd)
@@ -337,26 +337,26 @@ Public Class MDIForm
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblMBCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
 
-                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, stremployee, dblBytes, int_mintocomparewith, int_id, dblMBCost)
+                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_mintocomparewith, int_id, dblMBCost)
 
                                 'Uploading pc is now available for other clients
-                                myclsMDBConn.MakePCBusy(stremployee, 0)
+                                myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                 'Setting the timestart and timestop for the triggered-off account not equal!
-                                myclsMDBConn.LoggoffinDbaseDebtor(stremployee, strpswd)
+                                myclsMDBConn.LoggoffinDbaseDebtor(strPCName, strpswd)
 
 
                                 If int_pswdLen = 0 Then
                                     If int_redundantMin = 0 Then
-                                        Writeonbox(stremployee, int_redundantMin, 0, "Denyd Disclmr", Color.Black, 1, strpswd, dblCost, dblMBCost)
+                                        Writeonbox(strPCName, int_redundantMin, 0, "Denyd Disclmr", Color.Black, 1, strpswd, dblCost, dblMBCost)
                                     Else
-                                        Writeonbox(stremployee, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
+                                        Writeonbox(strPCName, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
                                     End If
                                 Else
                                     If myclsMDBConn.CheckifDebtorAcctExists(strpswd) Then
-                                        Writeonbox(stremployee, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
+                                        Writeonbox(strPCName, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
                                     Else
-                                        Writeonbox2(stremployee, Color.Black)
+                                        Writeonbox2(strPCName, Color.Black)
                                     End If
                                 End If
                                 Exit Do
@@ -367,24 +367,24 @@ Public Class MDIForm
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
-                                stremployee = strtemp.Substring(strtemp.IndexOf(",") + 1)
+                                strPCName = strtemp.Substring(strtemp.IndexOf(",") + 1)
 
                                 strtemp2 = (myclsMDBConn.logonnContract(strpswd, strIDD))
-                                If myclsMDBConn.checkifPCExistsInTblPCS(stremployee) = False Then
+                                If myclsMDBConn.checkifPCExistsInTblPCS(strPCName) = False Then
                                     myWriter.Write("NoPC,0")
                                     Exit Do
                                 ElseIf UCase(strtemp2.Substring(0, 3)) = "YES" Then
 
                                     'Correct username and password entered
-                                    ActionSuccess = (myclsMDBConn.TransferAddSecUpdatePCName(stremployee, strIDD))
+                                    ActionSuccess = (myclsMDBConn.TransferAddSecUpdatePCName(strPCName, strIDD))
 
-                                    myclsMDBConn.MakePCBusyB(stremployee, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
+                                    myclsMDBConn.MakePCBusyB(strPCName, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
                                 End If
 
                                 If ActionSuccess Then
 
                                     'Make datarow for the period of usage of the given PC by the given contract in tblcontractpcuse
-                                    myclsMDBConn.InsertinTblContractPCUse(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), int_ShiftID, g_str_employee, stremployee, strIDD, myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2))
+                                    myclsMDBConn.InsertinTblContractPCUse(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), int_ShiftID, g_str_employee, strPCName, strIDD, myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2))
 
                                     myWriter.Write(strtemp2 & ",0,0,0,0")
                                     strtemp2 = strtemp2.Substring(strtemp2.IndexOf(",") + 1)
@@ -395,9 +395,9 @@ Public Class MDIForm
                                     If strtemp4 = "0" Then
 
                                         'Simulate downloading with EvlaTra's own counters for contracts only
-                                        Writeonbox(stremployee, CType(strModuleNoAndComIDs, Integer), 0, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
+                                        Writeonbox(strPCName, CType(strModuleNoAndComIDs, Integer), 0, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
                                     ElseIf strtemp4 = "1" Then
-                                        Writeonbox(stremployee, CType(strModuleNoAndComIDs, Integer), CType(strreturnSERversion, Double), "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, CType(strModuleNoAndComIDs, Integer), CType(strreturnSERversion, Double), "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
                                     End If
 
                                 Else
@@ -416,7 +416,7 @@ Public Class MDIForm
 
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 int_redundantMin = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
@@ -428,20 +428,20 @@ Public Class MDIForm
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 strtemp4 = strtemp
 
-                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, stremployee) = True Then
+                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, strPCName) = True Then
                                     'True login is done
                                     If strtemp4 = "1" Then
-                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, stremployee)
+                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, strPCName)
                                         myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
 
                                     ElseIf strtemp4 = "0" Then
-                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, stremployee)
+                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, strPCName)
                                         myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
                                     End If
                                     If strtemp4 = "0" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
                                     ElseIf strtemp4 = "1" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
                                     End If
 
                                     strongoingtimes = CType(myclsMDBConn.CheckAddTimeContract(strIDD), String())
@@ -458,13 +458,13 @@ Public Class MDIForm
                                         ' No time to add yet, return "DontAddtime,XX"
                                         myWriter.Write("DontAddtime,XX")
 
-                                        myclsMDBConn.MakePCBusy(stremployee, -1)
+                                        myclsMDBConn.MakePCBusy(strPCName, -1)
                                     End If
                                 Else
-                                    If Not (myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, stremployee)) Then
+                                    If Not (myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, strPCName)) Then
 
                                         myWriter.Write("LLogoff,LLogoff")
-                                        Writeonbox(stremployee, int_redundantMin, dblBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
                                     End If
                                 End If
                                 Exit Do
@@ -472,7 +472,7 @@ Public Class MDIForm
                                 'Store type of contract: either 5 hours or unlimited
 
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
@@ -487,7 +487,7 @@ Public Class MDIForm
                             ElseIf int_oscillator = 11 Then
                                 'Used to update the 'Used' field in the database for Contracts
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
@@ -501,27 +501,27 @@ Public Class MDIForm
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strtemp4 = strtemp
 
-                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, stremployee) = True Then
+                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, strPCName) = True Then
 
                                     If strtemp4 = "1" Then
-                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, stremployee)
-                                        myclsMDBConn.MakePCBusy(stremployee, 0)
+                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, strPCName)
+                                        myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                         'Setting the timestart and timestop for the triggered-off account not equal!
-                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, stremployee)
+                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, strPCName)
                                         myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
                                     ElseIf strtemp4 = "0" Then
-                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, stremployee)
-                                        myclsMDBConn.MakePCBusy(stremployee, 0)
+                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, strPCName)
+                                        myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                         'Setting the timestart and timestop for the triggered-off account not equal!
-                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, stremployee)
+                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, strPCName)
                                         myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
                                     End If
                                     If strtemp4 = "0" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 3, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 3, strIDD, 0, 0)
                                     ElseIf strtemp4 = "1" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
                                     End If
                                     Exit Do
                                 End If
