@@ -101,7 +101,7 @@ Public Class MDIForm
         Dim iNetworkS As System.Net.Sockets.NetworkStream
         Dim myWriter As System.IO.BinaryWriter
         Dim int_oscillator, int_id, int_mintocomparewith, int_redundantMin, int_length As Integer
-        Dim int_pswdLen As Integer
+        Dim int_loggedOff As Integer
         Dim strPCName As String
         Dim myclsMDBConn As New clsMDBConn
         Dim ActionSuccess As Boolean = False
@@ -320,7 +320,7 @@ Public Class MDIForm
                                 strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
-                                int_pswdLen = myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd)
+                                int_loggedOff = myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 int_redundantMin = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
@@ -346,7 +346,7 @@ Public Class MDIForm
                                 myclsMDBConn.LoggoffinDbaseDebtor(strPCName, strpswd)
 
 
-                                If int_pswdLen = 0 Then
+                                If int_loggedOff = 0 Then
                                     If int_redundantMin = 0 Then
                                         Writeonbox(strPCName, int_redundantMin, 0, "Denyd Disclmr", Color.Black, 1, strpswd, dblCost, dblMBCost)
                                     Else
