@@ -117,9 +117,9 @@ Public Class MDIForm
         Dim strtype As String
         Dim strtemp5 As String
         Dim strIDD As String
-        Dim strpswd, strOldPswd, strreturnSERversion, strnewpswd As String
+        Dim strpswd, strOldPswd, strContractBytes, strnewpswd As String
         Dim bl_addTime As Boolean = False
-        Dim strModuleNoAndComIDs As String
+        Dim strContractSeconds As String
 
 
         Do
@@ -388,16 +388,16 @@ Public Class MDIForm
 
                                     myWriter.Write(strtemp2 & ",0,0,0,0")
                                     strtemp2 = strtemp2.Substring(strtemp2.IndexOf(",") + 1)
-                                    strModuleNoAndComIDs = strtemp2.Substring(0, strtemp2.IndexOf(","))
+                                    strContractSeconds = strtemp2.Substring(0, strtemp2.IndexOf(","))
                                     strtemp2 = strtemp2.Substring(strtemp2.IndexOf(",") + 1)
-                                    strreturnSERversion = strtemp2.Substring(0, strtemp2.IndexOf(","))
+                                    strContractBytes = strtemp2.Substring(0, strtemp2.IndexOf(","))
                                     strtemp4 = strtemp2.Substring(strtemp2.IndexOf(",") + 1)
                                     If strtemp4 = "0" Then
 
                                         'Simulate downloading with EvlaTra's own counters for contracts only
-                                        Writeonbox(strPCName, CType(strModuleNoAndComIDs, Integer), 0, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
+                                        Writeonbox(strPCName, CType(strContractSeconds, Integer), 0, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
                                     ElseIf strtemp4 = "1" Then
-                                        Writeonbox(strPCName, CType(strModuleNoAndComIDs, Integer), CType(strreturnSERversion, Double), "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, CType(strContractSeconds, Integer), CType(strContractBytes, Double), "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
                                     End If
 
                                 Else
