@@ -100,7 +100,7 @@ Public Class MDIForm
         Dim reader As System.IO.BinaryReader
         Dim iNetworkS As System.Net.Sockets.NetworkStream
         Dim myWriter As System.IO.BinaryWriter
-        Dim int_oscillator, int_id, int_mintocomparewith, int_redundantMin, int_length As Integer
+        Dim int_oscillator, int_bwPages, int_colourPages, int_redundantMin, int_length As Integer
         Dim int_loggedOff As Integer
         Dim strPCName As String
         Dim myclsMDBConn As New clsMDBConn
@@ -290,15 +290,15 @@ Public Class MDIForm
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 dblBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 dblMBCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 Writeonbox(strPCName, int_redundantMin, CType(Format(dblBytes, "#0.00"), Double), "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, dblCost, dblMBCost)
-                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_mintocomparewith, int_id, dblMBCost)
+                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_colourPages, int_bwPages, dblMBCost)
 
                                 If myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd) = 1 Then
                                     myWriter.Write("LLogoff,LLogoff")
@@ -327,9 +327,9 @@ Public Class MDIForm
                                 dblBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
 
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
 
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
@@ -337,7 +337,7 @@ Public Class MDIForm
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblMBCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
 
-                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_mintocomparewith, int_id, dblMBCost)
+                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_colourPages, int_bwPages, dblMBCost)
 
                                 'Uploading pc is now available for other clients
                                 myclsMDBConn.MakePCBusy(strPCName, 0)
@@ -422,9 +422,9 @@ Public Class MDIForm
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 dblContractBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 strtemp4 = strtemp
 
@@ -432,11 +432,11 @@ Public Class MDIForm
                                     'True login is done
                                     If strtemp4 = "1" Then
                                         myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, strPCName)
-                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
 
                                     ElseIf strtemp4 = "0" Then
                                         myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, strPCName)
-                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
                                     End If
                                     If strtemp4 = "0" Then
                                         Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
@@ -495,9 +495,9 @@ Public Class MDIForm
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblContractBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strtemp4 = strtemp
 
@@ -509,14 +509,14 @@ Public Class MDIForm
 
                                         'Setting the timestart and timestop for the triggered-off account not equal!
                                         myclsMDBConn.LoggoffindatabaseContract(strIDD, strPCName)
-                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
                                     ElseIf strtemp4 = "0" Then
                                         myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, strPCName)
                                         myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                         'Setting the timestart and timestop for the triggered-off account not equal!
                                         myclsMDBConn.LoggoffindatabaseContract(strIDD, strPCName)
-                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
                                     End If
                                     If strtemp4 = "0" Then
                                         Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 3, strIDD, 0, 0)
