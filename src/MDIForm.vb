@@ -39,7 +39,7 @@ Public Class MDIForm
         'register program with registry so that it runs at every startup
 
         Try
-            Dim regy As Boolean = WriteToRegistry(RegistryHive.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Run", "RunEvdaRex ", Application.StartupPath & "\Run EvdaRex.exe")
+            WriteToRegistry(RegistryHive.LocalMachine, "Software\Microsoft\Windows\CurrentVersion\Run", "RunEvdaRex ", Application.StartupPath & "\Run EvdaRex.exe")
         Catch
         End Try
     End Sub
@@ -100,9 +100,9 @@ Public Class MDIForm
         Dim reader As System.IO.BinaryReader
         Dim iNetworkS As System.Net.Sockets.NetworkStream
         Dim myWriter As System.IO.BinaryWriter
-        Dim int_oscillator, int_id, int_mintocomparewith, int_redundantMin, int_length As Integer
-        Dim int_pswdLen As Integer
-        Dim stremployee As String
+        Dim int_oscillator, int_bwPages, int_colourPages, int_redundantMin, int_length As Integer
+        Dim int_loggedOff As Integer
+        Dim strPCName As String
         Dim myclsMDBConn As New clsMDBConn
         Dim ActionSuccess As Boolean = False
         Dim blnResult As Boolean
@@ -117,16 +117,14 @@ Public Class MDIForm
         Dim strtype As String
         Dim strtemp5 As String
         Dim strIDD As String
-        Dim strpswd, strOldPswd, strreturnSERversion, strnewpswd As String
+        Dim strpswd, strOldPswd, strContractBytes, strnewpswd As String
         Dim bl_addTime As Boolean = False
-        Dim strModuleNoAndComIDs As String
-        Dim mycurrentthread As Threading.Thread
+        Dim strContractSeconds As String
 
 
         Do
             ' Accept the connection request
             Try
-                mycurrentthread = System.Threading.Thread.CurrentThread
 
                 clientSocket = Listener.AcceptSocket   ' Used to accept a connection request
                 iNetworkS = New System.Net.Sockets.NetworkStream(clientSocket)
@@ -158,13 +156,13 @@ Public Class MDIForm
                                 'A client computer with a valid client number is requesting to logon with the
                                 'password specified in phrase
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
-                                stremployee = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                strtemp2 = (myclsMDBConn.logonn(strpswd, stremployee))
+                                strPCName = strtemp.Substring(strtemp.IndexOf(",") + 1)
+                                strtemp2 = (myclsMDBConn.logonn(strpswd, strPCName))
                                 If UCase(strtemp2.Substring(0, 3)) = "YES" Then
                                     'Correct password entered
                                     ActionSuccess = myclsMDBConn.AddTime(strpswd, 0)
-                                    myclsMDBConn.MakePCBusy(stremployee, -1)
-                                    myclsMDBConn.UploadtimeInTemp(strpswd, CType(strtemp2.Substring(strtemp2.IndexOf(",") + 1), Integer), stremployee)
+                                    myclsMDBConn.MakePCBusy(strPCName, -1)
+                                    myclsMDBConn.UploadtimeInTemp(strpswd, CType(strtemp2.Substring(strtemp2.IndexOf(",") + 1), Integer), strPCName)
                                 End If
                                 If ActionSuccess Then
                                     myWriter.Write(strtemp2)
@@ -177,9 +175,9 @@ Public Class MDIForm
                                 'specified rate depending on their needs
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 int_redundantMin = CType(strtemp.Substring(strtemp.IndexOf(",") + 1), Integer)
-                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, stremployee)
+                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, strPCName)
                                 'The clientapplication needs to know if the password is correct so that it can start
                                 'posting the used time
                                 If Not (myclsMDBConn.CheckAddTime(strpswd) = False) Then
@@ -187,14 +185,14 @@ Public Class MDIForm
                                     myWriter.Write(strtemp5)
                                 ElseIf myclsMDBConn.CheckIFAcctISLoggedOff(strpswd) = 1 Then
                                     myWriter.Write("LLogoff,LLogoff")
-                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistPrepaid(strpswd, stremployee) = False Then
+                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistPrepaid(strpswd, strPCName) = False Then
                                     myWriter.Write("LLogoff,LLogoff")
                                 Else
 
                                     ' No time to add yet, return "DontAddtime,XX"
                                     myWriter.Write("DontAddtime,XX")
 
-                                    myclsMDBConn.MakePCBusy(stremployee, -1)
+                                    myclsMDBConn.MakePCBusy(strPCName, -1)
                                 End If
 
                                 Exit Do
@@ -215,31 +213,31 @@ Public Class MDIForm
 
                                 'Used to update the 'Used' field in the database for Prepaid PC's
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
 
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 int_redundantMin = CType(strtemp.Substring(strtemp.IndexOf(",") + 1), Integer)
 
-                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, stremployee)
+                                myclsMDBConn.UploadtimeInTemp(strpswd, int_redundantMin, strPCName)
 
                                 'Uploading pc is now available for other clients
-                                myclsMDBConn.MakePCBusy(stremployee, 0)
+                                myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                 'Setting the timestart and timestop for the triggered-off account not equal!
-                                myclsMDBConn.Loggoffindatabase(strpswd, stremployee)
+                                myclsMDBConn.Loggoffindatabase(strpswd, strPCName)
                                 Exit Do
                             ElseIf int_oscillator = 5 Then
 
                                 'Debtor login
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
-                                strtemp2 = (myclsMDBConn.logonnDebtor(strpswd, stremployee))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strtemp2 = (myclsMDBConn.logonnDebtor(strpswd, strPCName))
                                 If UCase(strtemp2.Substring(0, 3)) = "YES" Then
                                     'Correct password entered
                                     ActionSuccess = myclsMDBConn.SetLoggedOffInTempDebtor(strpswd, 0)
-                                    myclsMDBConn.MakePCBusyB(stremployee, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
+                                    myclsMDBConn.MakePCBusyB(strPCName, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
 
                                 End If
                                 If ActionSuccess Then
@@ -272,7 +270,7 @@ Public Class MDIForm
                                     strtemp3 = strtemp3.Substring(strtemp3.IndexOf(",") + 1)
                                     dblBytes = CType(strtemp3.Substring(0, strtemp3.IndexOf(",")), Double)
 
-                                    Writeonbox(stremployee, int_redundantMin, dblBytes, "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, 0, 0)
+                                    Writeonbox(strPCName, int_redundantMin, dblBytes, "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, 0, 0)
                                 Else
                                     myWriter.Write("No,0")
                                 End If
@@ -286,32 +284,32 @@ Public Class MDIForm
 
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 int_redundantMin = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 dblBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 dblMBCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
-                                Writeonbox(stremployee, int_redundantMin, CType(Format(dblBytes, "#0.00"), Double), "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, dblCost, dblMBCost)
-                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, stremployee, dblBytes, int_mintocomparewith, int_id, dblMBCost)
+                                Writeonbox(strPCName, int_redundantMin, CType(Format(dblBytes, "#0.00"), Double), "PSWD:" & strpswd, Color.SteelBlue, 1, strpswd, dblCost, dblMBCost)
+                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_colourPages, int_bwPages, dblMBCost)
 
                                 If myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd) = 1 Then
                                     myWriter.Write("LLogoff,LLogoff")
-                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistDebtor(strpswd, stremployee) = False Then
+                                ElseIf myclsMDBConn.checkifPSWDandPCNameCoexistDebtor(strpswd, strPCName) = False Then
                                     myWriter.Write("LLogoff,LLogoff")
                                 Else
 
                                     ' No time to add yet, return "DontAddtime,XX"
                                     myWriter.Write("DontAddtime,XX")
 
-                                    myclsMDBConn.MakePCBusy(stremployee, -1)
+                                    myclsMDBConn.MakePCBusy(strPCName, -1)
                                 End If
 
                                 Exit Do
@@ -319,19 +317,19 @@ Public Class MDIForm
                             ElseIf int_oscillator = 7 Then
                                 'Debtor logff
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
-                                int_pswdLen = myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd)
+                                int_loggedOff = myclsMDBConn.CheckIFAcctISLoggedOffDebtor(strpswd)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 int_redundantMin = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
 
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
 
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
@@ -339,26 +337,26 @@ Public Class MDIForm
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblMBCost = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
 
-                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, stremployee, dblBytes, int_mintocomparewith, int_id, dblMBCost)
+                                myclsMDBConn.UploadtimeInTempDebtors(strpswd, int_redundantMin, dblCost, strPCName, dblBytes, int_colourPages, int_bwPages, dblMBCost)
 
                                 'Uploading pc is now available for other clients
-                                myclsMDBConn.MakePCBusy(stremployee, 0)
+                                myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                 'Setting the timestart and timestop for the triggered-off account not equal!
-                                myclsMDBConn.LoggoffinDbaseDebtor(stremployee, strpswd)
+                                myclsMDBConn.LoggoffinDbaseDebtor(strPCName, strpswd)
 
 
-                                If int_pswdLen = 0 Then
+                                If int_loggedOff = 0 Then
                                     If int_redundantMin = 0 Then
-                                        Writeonbox(stremployee, int_redundantMin, 0, "Denyd Disclmr", Color.Black, 1, strpswd, dblCost, dblMBCost)
+                                        Writeonbox(strPCName, int_redundantMin, 0, "Denyd Disclmr", Color.Black, 1, strpswd, dblCost, dblMBCost)
                                     Else
-                                        Writeonbox(stremployee, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
+                                        Writeonbox(strPCName, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
                                     End If
                                 Else
                                     If myclsMDBConn.CheckifDebtorAcctExists(strpswd) Then
-                                        Writeonbox(stremployee, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
+                                        Writeonbox(strPCName, int_redundantMin, dblBytes, "L-off:" & strpswd, Color.Red, 1, strpswd, dblCost, dblMBCost)
                                     Else
-                                        Writeonbox2(stremployee, Color.Black)
+                                        Writeonbox2(strPCName, Color.Black)
                                     End If
                                 End If
                                 Exit Do
@@ -369,37 +367,37 @@ Public Class MDIForm
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strpswd = strtemp.Substring(0, strtemp.IndexOf(","))
-                                stremployee = strtemp.Substring(strtemp.IndexOf(",") + 1)
+                                strPCName = strtemp.Substring(strtemp.IndexOf(",") + 1)
 
                                 strtemp2 = (myclsMDBConn.logonnContract(strpswd, strIDD))
-                                If myclsMDBConn.checkifPCExistsInTblPCS(stremployee) = False Then
+                                If myclsMDBConn.checkifPCExistsInTblPCS(strPCName) = False Then
                                     myWriter.Write("NoPC,0")
                                     Exit Do
                                 ElseIf UCase(strtemp2.Substring(0, 3)) = "YES" Then
 
                                     'Correct username and password entered
-                                    ActionSuccess = (myclsMDBConn.TransferAddSecUpdatePCName(stremployee, strIDD))
+                                    ActionSuccess = (myclsMDBConn.TransferAddSecUpdatePCName(strPCName, strIDD))
 
-                                    myclsMDBConn.MakePCBusyB(stremployee, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
+                                    myclsMDBConn.MakePCBusyB(strPCName, -1, clientSocket.RemoteEndPoint.ToString.Substring(0, clientSocket.RemoteEndPoint.ToString.IndexOf(":")))
                                 End If
 
                                 If ActionSuccess Then
 
                                     'Make datarow for the period of usage of the given PC by the given contract in tblcontractpcuse
-                                    myclsMDBConn.InsertinTblContractPCUse(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), int_ShiftID, g_str_employee, stremployee, strIDD, myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2))
+                                    myclsMDBConn.InsertinTblContractPCUse(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), int_ShiftID, g_str_employee, strPCName, strIDD, myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(0), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2), myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(2))
 
                                     myWriter.Write(strtemp2 & ",0,0,0,0")
                                     strtemp2 = strtemp2.Substring(strtemp2.IndexOf(",") + 1)
-                                    strModuleNoAndComIDs = strtemp2.Substring(0, strtemp2.IndexOf(","))
+                                    strContractSeconds = strtemp2.Substring(0, strtemp2.IndexOf(","))
                                     strtemp2 = strtemp2.Substring(strtemp2.IndexOf(",") + 1)
-                                    strreturnSERversion = strtemp2.Substring(0, strtemp2.IndexOf(","))
+                                    strContractBytes = strtemp2.Substring(0, strtemp2.IndexOf(","))
                                     strtemp4 = strtemp2.Substring(strtemp2.IndexOf(",") + 1)
                                     If strtemp4 = "0" Then
 
                                         'Simulate downloading with EvlaTra's own counters for contracts only
-                                        Writeonbox(stremployee, CType(strModuleNoAndComIDs, Integer), 0, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
+                                        Writeonbox(strPCName, CType(strContractSeconds, Integer), 0, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
                                     ElseIf strtemp4 = "1" Then
-                                        Writeonbox(stremployee, CType(strModuleNoAndComIDs, Integer), CType(strreturnSERversion, Double), "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, CType(strContractSeconds, Integer), CType(strContractBytes, Double), "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
                                     End If
 
                                 Else
@@ -418,32 +416,32 @@ Public Class MDIForm
 
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 int_redundantMin = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 dblContractBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 strtemp4 = strtemp
 
-                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, stremployee) = True Then
+                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, strPCName) = True Then
                                     'True login is done
                                     If strtemp4 = "1" Then
-                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, stremployee)
-                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, strPCName)
+                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
 
                                     ElseIf strtemp4 = "0" Then
-                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, stremployee)
-                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, strPCName)
+                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
                                     End If
                                     If strtemp4 = "0" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 3, strIDD, 0, 0)
                                     ElseIf strtemp4 = "1" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con:" & strIDD, Color.SteelBlue, 2, strIDD, 0, 0)
                                     End If
 
                                     strongoingtimes = CType(myclsMDBConn.CheckAddTimeContract(strIDD), String())
@@ -460,13 +458,13 @@ Public Class MDIForm
                                         ' No time to add yet, return "DontAddtime,XX"
                                         myWriter.Write("DontAddtime,XX")
 
-                                        myclsMDBConn.MakePCBusy(stremployee, -1)
+                                        myclsMDBConn.MakePCBusy(strPCName, -1)
                                     End If
                                 Else
-                                    If Not (myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, stremployee)) Then
+                                    If Not (myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, strPCName)) Then
 
                                         myWriter.Write("LLogoff,LLogoff")
-                                        Writeonbox(stremployee, int_redundantMin, dblBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
                                     End If
                                 End If
                                 Exit Do
@@ -474,7 +472,7 @@ Public Class MDIForm
                                 'Store type of contract: either 5 hours or unlimited
 
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Substring(strtemp.IndexOf(",") + 1)
@@ -489,7 +487,7 @@ Public Class MDIForm
                             ElseIf int_oscillator = 11 Then
                                 'Used to update the 'Used' field in the database for Contracts
                                 strtemp = strtemp
-                                stremployee = strtemp.Substring(0, strtemp.IndexOf(","))
+                                strPCName = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strIDD = strtemp.Substring(0, strtemp.IndexOf(","))
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
@@ -497,33 +495,33 @@ Public Class MDIForm
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 dblContractBytes = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Double)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
-                                int_id = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_bwPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
-                                int_mintocomparewith = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
+                                int_colourPages = CType(strtemp.Substring(0, strtemp.IndexOf(",")), Integer)
                                 strtemp = strtemp.Remove(0, strtemp.IndexOf(",") + 1)
                                 strtemp4 = strtemp
 
-                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, stremployee) = True Then
+                                If myclsMDBConn.checkifUsernameandPCNameCoexistContract(strIDD, strPCName) = True Then
 
                                     If strtemp4 = "1" Then
-                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, stremployee)
-                                        myclsMDBConn.MakePCBusy(stremployee, 0)
+                                        myclsMDBConn.UploadtimeInContract(strIDD, int_redundantMin, dblContractBytes, strPCName)
+                                        myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                         'Setting the timestart and timestop for the triggered-off account not equal!
-                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, stremployee)
-                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, strPCName)
+                                        myclsMDBConn.UpdateinTblContractPCUse(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
                                     ElseIf strtemp4 = "0" Then
-                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, stremployee)
-                                        myclsMDBConn.MakePCBusy(stremployee, 0)
+                                        myclsMDBConn.UploadtimeInContractUnlimitedMB(strIDD, int_redundantMin, strPCName)
+                                        myclsMDBConn.MakePCBusy(strPCName, 0)
 
                                         'Setting the timestart and timestop for the triggered-off account not equal!
-                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, stremployee)
-                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_mintocomparewith, int_id)
+                                        myclsMDBConn.LoggoffindatabaseContract(strIDD, strPCName)
+                                        myclsMDBConn.UpdateinTblContractPCUseUnlimitedMB(myclsMDBConn.getTopIDforGivenContractID(myclsMDBConn.getDSSecContrID4romtblContractNames(strIDD).Rows(0)(1)), int_redundantMin, dblContractBytes, int_colourPages, int_bwPages)
                                     End If
                                     If strtemp4 = "0" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 3, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 3, strIDD, 0, 0)
                                     ElseIf strtemp4 = "1" Then
-                                        Writeonbox(stremployee, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
+                                        Writeonbox(strPCName, int_redundantMin, dblContractBytes, "Con-off:" & strIDD, Color.Black, 2, strIDD, 0, 0)
                                     End If
                                     Exit Do
                                 End If
@@ -695,305 +693,305 @@ Public Class MDIForm
                 Case "btn11"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn11.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn11.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn11.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn11.BackColor = strColour
                     End If
 
                 Case "btn12"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn12.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn12.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn12.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn12.BackColor = strColour
                     End If
                 Case "btn13"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn13.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn13.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn13.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn13.BackColor = strColour
                     End If
                 Case "btn14"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn14.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn14.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn14.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn14.BackColor = strColour
                     End If
                 Case "btn15"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn15.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn15.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn15.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn15.BackColor = strColour
                     End If
                 Case "btn21"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn21.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn21.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn21.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn21.BackColor = strColour
                     End If
 
                 Case "btn22"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn22.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn22.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn22.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn22.BackColor = strColour
                     End If
 
                 Case "btn23"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn23.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn23.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn23.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn23.BackColor = strColour
                     End If
                 Case "btn24"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn24.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn24.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn24.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn24.BackColor = strColour
                     End If
                 Case "btn25"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn25.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn25.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn25.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn25.BackColor = strColour
                     End If
                 Case "btn31"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn31.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn31.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn31.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn31.BackColor = strColour
                     End If
                 Case "btn32"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn32.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn32.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn32.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn32.BackColor = strColour
                     End If
                 Case "btn33"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn33.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn33.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn33.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn33.BackColor = strColour
                     End If
                 Case "btn34"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn34.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn34.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn34.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn34.BackColor = strColour
                     End If
                 Case "btn35"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
 
                         frm1.btn35.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn35.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn35.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn35.BackColor = strColour
                     End If
                 Case "btn41"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn41.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn41.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn41.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn41.BackColor = strColour
                     End If
                 Case "btn42"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn42.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn42.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn42.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn42.BackColor = strColour
                     End If
                 Case "btn43"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn43.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn43.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn43.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn43.BackColor = strColour
                     End If
                 Case "btn44"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn44.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn44.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn44.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn44.BackColor = strColour
                     End If
                 Case "btn45"
                     If intSource = 1 Then
                         If str_Pricestructuretype <> "1" Then
-                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(CType(dbl_Cost, Double), "#0.00") & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB/R " & Format(CType(dbl_MBCost, Double), "#0.00") & vbLf & "Total: R " & Format(CType(dbl_Cost + dbl_MBCost, Double), "#0.00") & vbLf & strType
+                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & "/R " & Format(dbl_Cost, "#0.00") & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB/R " & Format(dbl_MBCost, "#0.00") & vbLf & "Total: R " & Format(dbl_Cost + dbl_MBCost, "#0.00") & vbLf & strType
                         Else
-                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                            frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         End If
                         frm1.btn45.BackColor = strColour
                     ElseIf intSource = 2 Then
-                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn45.BackColor = strColour
                     ElseIf intSource = 3 Then
-                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(CType(dblBytes / 1000000, Double), "#0.0") & " MB" & vbLf & strType
+                        frm1.btn45.Text = strPCName & vbLf & myclsgeneral.hhmmssConverter(intusedTime) & vbLf & "Used: " & Format(dblBytes / 1000000, "#0.0") & " MB" & vbLf & strType
                         frm1.btn45.BackColor = strColour
                     End If
             End Select
