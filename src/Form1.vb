@@ -121,8 +121,7 @@ Public Class Form1
                 Else
                     msg = Str_Pcname & " - Prepaid session is logged off, do you want to permit relogin?"
                     response = MsgBox(msg, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-                    ' 6 is the Yes result of a Yes/No message box.
-                    If response = 6 Then
+                    If response = vbYes Then
                         ' ReloginAcct runs before the dialog opens. On No, neither runs.
                         objbDatabase.ReloginAcct(str_Pswd, Str_Pcname)
                         objLoginLogOff.ShowDialog()
@@ -143,7 +142,7 @@ Public Class Form1
             If objbDatabase.CheckIFPCISBusyinTblPCs(Str_Pcname) <> 0 Then
                 msg = "Prepaid " & Str_Pcname & " will be logged off. Proceed?"
                 response = MsgBox(msg, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-                If response = 6 Then
+                If response = vbYes Then
                     ' The password is looked up again here rather than reusing str_Pswd.
                     objbDatabase.Loggoffindatabase(objbDatabase.getPSWDforMostRecentUser(Str_Pcname), Str_Pcname)
                     objnewsession.ShowDialog()
@@ -154,7 +153,7 @@ Public Class Form1
                 If objbDatabase.checkiflastsessionisloggedoff(Str_Pcname) <> 1 Then
                     msg = "Prepaid: " & Str_Pcname & " will be logged off. Proceed?"
                     response = MsgBox(msg, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-                    If response = 6 Then
+                    If response = vbYes Then
                         objbDatabase.Loggoffindatabase(objbDatabase.getPSWDforMostRecentUser(Str_Pcname), Str_Pcname)
                         objnewsession.ShowDialog()
                     End If
@@ -169,9 +168,9 @@ Public Class Form1
             If objbDatabase.CheckIFAcctISLoggedOff(str_Pswd) <> 1 Or objbDatabase.CheckIFPCISBusyinTblPCs(Str_Pcname) <> 0 Then
                 str_question = "Prepaid: " & Str_Pcname & " will be logged off before transfer. Proceed?"
                 response = MsgBox(str_question, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-                If response = 6 Then
+                If response = vbYes Then
                     Dim lng_Response As Integer = objbDatabase.Loggoffindatabase(str_Pswd, Str_Pcname)
-                ElseIf response = 7 Then
+                ElseIf response = vbNo Then
                     Exit Sub
                 End If
             End If
@@ -183,7 +182,7 @@ Public Class Form1
             str_question = "Prepaid: Are you sure you wan't to log off " & Str_Pcname & "?"
 
             response = MsgBox(str_question, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-            If response = 6 Then
+            If response = vbYes Then
                 objbDatabase.Loggoffindatabase(str_Pswd, Str_Pcname)
             End If
         ElseIf RdoSetup.Checked Then
@@ -448,7 +447,7 @@ Public Class Form1
         ' path is taken only when the box is steel blue and RDOlogoffContract is checked.
         If btnName.BackColor.GetHashCode = Color.SteelBlue.GetHashCode And RDOlogoffContract.Checked = True Then
             response = MsgBox(str_question, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-            If response = 6 Then
+            If response = vbYes Then
                 blResponse = objbDatabase.LoggoffindatabaseContractB(objbDatabase.GetPCKnowingArrayPos(PCposition))
             End If
             ' This exits whether the answer was Yes or No, so a steel-blue box clicked in contract
