@@ -192,7 +192,7 @@ Public Class FrmUnpaidAcctsPC
                     objSellDebtor.setMode("1pc")
                     objSellDebtor.setPSWD(CStr(DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)))
                     objSellDebtor.setTempDebtorsID(CInt(DataGrid1(DataGrid1.CurrentCell.RowNumber, 10)))
-                    objSellDebtor.Text = CStr("Process payment (password-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 0) & ";  PC Name-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 1) & ")")
+                    objSellDebtor.Text = "Process payment (password-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 0) & ";  PC Name-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 1) & ")"
                     objSellDebtor.setPCName(CStr(DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)))
                     ' ShowDialog blocks, so this list closes only after the payment dialog does.
                     objSellDebtor.ShowDialog()
@@ -211,7 +211,7 @@ Public Class FrmUnpaidAcctsPC
 
             objSellDebtor.setPSWD(CStr(DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)))
             objSellDebtor.setTempDebtorsID(CInt(DataGrid1(DataGrid1.CurrentCell.RowNumber, 10)))
-            objSellDebtor.Text = CStr("Process payment (password-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 0) & ";  PC Name-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 1) & ")")
+            objSellDebtor.Text = "Process payment (password-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 0) & ";  PC Name-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 1) & ")"
             objSellDebtor.setPCName(CStr(DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)))
             objSellDebtor.ShowDialog()
             Close()

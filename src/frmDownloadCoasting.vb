@@ -16,7 +16,7 @@ Public Class frmDownloadCoasting
         ' The customer's average MB per minute is compared with the allowed rate. For example, 20
         ' MB per 30 minutes is 0.667 MB/min, and 60 MB in 97 minutes is 0.619 MB/min, so nothing
         ' is charged.
-        If Val(Val(txtMB.Text) / Val(txtMinutes.Text)) >= Val(Val(txttotalMBDownloaded.Text) / Val(txtTimeSpentbycustomer.Text)) _
+        If Val(txtMB.Text) / Val(txtMinutes.Text) >= Val(txttotalMBDownloaded.Text) / Val(txtTimeSpentbycustomer.Text) _
             And Val(txtTimeSpentbycustomer.Text) > 0 Then
             'total band width per minute >= total bandwith per minute
             txtExcessMBtochargefor.Text = 0
@@ -38,17 +38,17 @@ Public Class frmDownloadCoasting
             txtExcessMBtochargefor.Text = Val(txttotalMBDownloaded.Text) - Val(txtMB.Text)
             lblcalculatedcost.Text = Format(Val(txtExcessMBtochargefor.Text) * Val(txtCostperMB.Text), "#0.00")
 
-        ElseIf (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text)) * Val(Val(txtMB.Text))) <= Val(txttotalMBDownloaded.Text) Then
+        ElseIf (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text)) * Val(txtMB.Text)) <= Val(txttotalMBDownloaded.Text) Then
             txtExcessMBtochargefor.Text = 0
             lblcalculatedcost.Text = Format(Val(txtExcessMBtochargefor.Text) * Val(txtCostperMB.Text), "#0.00")
 
-        ElseIf (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text)) * Val(Val(txtMB.Text))) > Val(txttotalMBDownloaded.Text) Then
-            txtExcessMBtochargefor.Text = Val(txttotalMBDownloaded.Text) - (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text)) * Val(Val(txtMB.Text)))
+        ElseIf (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text)) * Val(txtMB.Text)) > Val(txttotalMBDownloaded.Text) Then
+            txtExcessMBtochargefor.Text = Val(txttotalMBDownloaded.Text) - (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text)) * Val(txtMB.Text))
             lblcalculatedcost.Text = Format(Val(txtExcessMBtochargefor.Text) * Val(txtCostperMB.Text), "#0.00")
 
         ElseIf Val(txtTimeSpentbycustomer.Text) > 0 Then
             'total band width per minute >= total bandwith per minute
-            txtExcessMBtochargefor.Text = Format(((Val(Val(txttotalMBDownloaded.Text) / Val(txtTimeSpentbycustomer.Text)) - Val(Val(txtMB.Text) / Val(txtMinutes.Text))) * Val(txtTimeSpentbycustomer.Text)), "#0.00")
+            txtExcessMBtochargefor.Text = Format(((Val(txttotalMBDownloaded.Text) / Val(txtTimeSpentbycustomer.Text) - Val(txtMB.Text) / Val(txtMinutes.Text)) * Val(txtTimeSpentbycustomer.Text)), "#0.00")
             lblcalculatedcost.Text = Format(Val(txtExcessMBtochargefor.Text) * Val(txtCostperMB.Text), "#0.00")
 
         Else
@@ -59,7 +59,7 @@ Public Class frmDownloadCoasting
 
     Sub deleteme2()
         Dim dblAllowedfreedownloads, dblActualdownloads As Double
-        dblAllowedfreedownloads = (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text))) * Val(Val(txtMB.Text))
+        dblAllowedfreedownloads = (Math.Ceiling(Val(txtTimeSpentbycustomer.Text) / Val(txtMinutes.Text))) * Val(txtMB.Text)
         dblActualdownloads = Val(txttotalMBDownloaded.Text)
 
         If txtMB.Text = 0 Then
@@ -87,13 +87,13 @@ Public Class frmDownloadCoasting
         ' Any part of a megabyte is billed as a whole one, so 95.3 MB counts as 96.
         dbl_ActualBandwithbyCustomerMB = Math.Ceiling(dbl_ActualBandwithbyCustomerMB)
         'every 30 min can get 20MB   (97 / 30) * 20 = 80
-        dblAllowedfreedownloads = (Math.Ceiling(Val(dbl_TimeSpentbycustomer) / Val(dbl_AllowedfreedownloadBlockMin))) * Val(dbl_AllowedfreedownloadMB)
+        dblAllowedfreedownloads = (Math.Ceiling(dbl_TimeSpentbycustomer / dbl_AllowedfreedownloadBlockMin)) * dbl_AllowedfreedownloadMB
         dblActualdownloads = Val(Format(dbl_ActualBandwithbyCustomerMB, "#0.0"))
 
         ' Double division by zero does not throw, so working out the allowance first is harmless.
         ' A zero block length then bills every downloaded MB.
         If dbl_AllowedfreedownloadBlockMin = 0 Then
-            dblCalculatedCost = dblActualdownloads * Val(dbl_PenaltyChargeforExceeding)
+            dblCalculatedCost = dblActualdownloads * dbl_PenaltyChargeforExceeding
             txtExcessMBtochargefor.Text = dblActualdownloads
             CalculatebandwithCost = dblCalculatedCost
             Exit Function
@@ -108,7 +108,7 @@ Public Class frmDownloadCoasting
             ' - 80 = 16 MB excess, costing 8.00.
             dblExcessdownload = dblActualdownloads - dblAllowedfreedownloads
             txtExcessMBtochargefor.Text = dblExcessdownload
-            dblCalculatedCost = dblExcessdownload * Val(dbl_PenaltyChargeforExceeding)
+            dblCalculatedCost = dblExcessdownload * dbl_PenaltyChargeforExceeding
             CalculatebandwithCost = dblCalculatedCost
             Exit Function
         End If

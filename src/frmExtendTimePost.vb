@@ -163,7 +163,7 @@ Public Class frmExtendTimePost
         Dim cDbaseconn As New clsMDBConn
         Dim blnEditCustomer As Boolean
         Dim strBoxIndex As String
-        Dim strboxRef As String = ModuleConn.btn.Name.ToString
+        Dim strboxRef As String = ModuleConn.btn.Name
         ' Drops the first three characters of the button name, so "btn5" gives "5". ModuleConn.btn
         ' must already be set when this runs.
         strBoxIndex = strboxRef.Substring(3)

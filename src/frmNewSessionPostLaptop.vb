@@ -37,13 +37,13 @@ Public Class frmNewSessionPostLaptop
                 ' Any price structure other than "1" shows a starting cost. minutes is 0, so the
                 ' cost is asked for 0 / 60 = 0 hours.
                 If str_Pricestructuretype <> "1" Then
-                    btn.Text = lblPCName.Text + vbLf + "00:00:00" + vbLf + "R " + Format(CDbl(pcheck.getOptionACost(str_Pricestructuretype, (minutes / 60), dbl_firstMin, dbl_firstCost, _
+                    btn.Text = lblPCName.Text + vbLf + "00:00:00" + vbLf + "R " + Format(pcheck.getOptionACost(str_Pricestructuretype, (minutes / 60), dbl_firstMin, dbl_firstCost, _
                     dbl_fixedratecost, dbl_fixedratemin, _
                     dbldiscountSec, _
                     gdbl_r1A, gdbl_r1B, gdbl_r2A, gdbl_r2B, gdbl_r3A, _
                     gdbl_r3B, gdbl_r4A, gdbl_r4B, gdbl_r5A, gdbl_r5B, _
                     gdbl_r6A, gdbl_r6B, g_optBFixedCost, g_optBfixedMin, _
-                                                                                       g_optBDiscountSeconds)), "#0.00") + vbLf + "LaptopID:" + lblPswd.Text
+                                                                                       g_optBDiscountSeconds), "#0.00") + vbLf + "LaptopID:" + lblPswd.Text
                 Else
                     btn.Text = lblPCName.Text _
                 + vbLf + _
