@@ -6,12 +6,12 @@ Public Class PCUsePriceSetup
     ''' </summary>
     Private Sub PCUsePriceSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim obj As New clsMDBConn
-        Dim encSt As String
+        Dim strStructureType As String
 
-        encSt = obj.getPriceStructureType()
+        strStructureType = obj.getPriceStructureType()
         ' Option C needs no group box, so the buttons move up under the last radio button (72 + 24
         ' = 96) and the form shrinks to 220.
-        If encSt = "1" Then
+        If strStructureType = "1" Then
             GBOptionA.Visible = False
             GBOptionB.Visible = False
             RDOptC.Checked = True
@@ -20,7 +20,7 @@ Public Class PCUsePriceSetup
             btnCancel.Top = 130
             lblNote.Top = 154
             Me.Height = 220
-        ElseIf encSt = "2" Then
+        ElseIf strStructureType = "2" Then
             ' If we have data from A
             GBOptionA.Visible = True
             GBOptionB.Visible = False
@@ -39,7 +39,7 @@ Public Class PCUsePriceSetup
 
             ' and set text boxese
 
-        ElseIf encSt = "3" Then
+        ElseIf strStructureType = "3" Then
             ' If we have data from B
             GBOptionA.Visible = False
             GBOptionB.Visible = True
@@ -383,48 +383,48 @@ Public Class PCUsePriceSetup
 
     Sub setOptionAText()
         Dim obj As New clsMDBConn
-        Dim encOp() As String
+        Dim arrOptionA() As String
 
         ' Needs at least five entries, in the order given below. An array with fewer entries
         ' throws here.
-        encOp = obj.getOptionApriceStructure
+        arrOptionA = obj.getOptionApriceStructure
         'Firstcost, FirstMin, DiscountSecs, blockcost, Fixedmin
-        txtoptAfirstcost.Text = encOp(0)
-        txtOptAmin.Text = encOp(1)
-        txtOptADiscountSeconds.Text = encOp(2)
-        txtOptABlockcost.Text = encOp(3)
-        txtOptAfixedblockmin.Text = encOp(4)
+        txtoptAfirstcost.Text = arrOptionA(0)
+        txtOptAmin.Text = arrOptionA(1)
+        txtOptADiscountSeconds.Text = arrOptionA(2)
+        txtOptABlockcost.Text = arrOptionA(3)
+        txtOptAfixedblockmin.Text = arrOptionA(4)
 
     End Sub
 
     Sub setOptionBText()
         Dim obj As New clsMDBConn
-        Dim enc() As String
+        Dim arrOptionB() As String
 
         ' Needs at least 15 entries. Indexes 0 to 5 are row minutes, 6 to 11 are row costs, then
         ' come fixed cost, fixed minutes and discount seconds. saveoptionB receives the fields in
         ' this same order.
-        enc = obj.getOptionBpriceStructure
+        arrOptionB = obj.getOptionBpriceStructure
         'b1min, b2min, b3min, b4min, b5min, b6min, bf1, bf2, bf3, bf4, bf5, bf6, bf7, bf8, discsecs
-        txtOptB1stblock.Text = enc(0)
-        txtOptB2ndBlock.Text = enc(1)
-        txtOptB3rdBlock.Text = enc(2)
-        txtOptB4thblock.Text = enc(3)
-        txtOptB5thblock.Text = enc(4)
-        txtOptB6thblock.Text = enc(5)
+        txtOptB1stblock.Text = arrOptionB(0)
+        txtOptB2ndBlock.Text = arrOptionB(1)
+        txtOptB3rdBlock.Text = arrOptionB(2)
+        txtOptB4thblock.Text = arrOptionB(3)
+        txtOptB5thblock.Text = arrOptionB(4)
+        txtOptB6thblock.Text = arrOptionB(5)
 
 
-        txtOptB1stmin.Text = enc(6)
-        txtOptB2ndmin.Text = enc(7)
-        txtOptB3rdmin.Text = enc(8)
-        txtOptB4thmin.Text = enc(9)
-        txtOptB5thmin.Text = enc(10)
-        txtOptB6thmin.Text = enc(11)
+        txtOptB1stmin.Text = arrOptionB(6)
+        txtOptB2ndmin.Text = arrOptionB(7)
+        txtOptB3rdmin.Text = arrOptionB(8)
+        txtOptB4thmin.Text = arrOptionB(9)
+        txtOptB5thmin.Text = arrOptionB(10)
+        txtOptB6thmin.Text = arrOptionB(11)
 
 
-        txtOptBfixedblockCost.Text = enc(12)
-        txtoptBfixedblockmin.Text = enc(13)
-        txtOptBsecondsdiscount.Text = enc(14)
+        txtOptBfixedblockCost.Text = arrOptionB(12)
+        txtoptBfixedblockmin.Text = arrOptionB(13)
+        txtOptBsecondsdiscount.Text = arrOptionB(14)
 
     End Sub
 

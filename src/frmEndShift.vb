@@ -213,8 +213,8 @@ Public Class frmEndShift
         Dim ExecuteTransaction As Boolean
         Dim command As New OleDbCommand
         Dim datatable As New DataTable
-        Dim rowcount, x As Integer
-        Dim INSERTBACKTOTEMP, FwdToSales, FwdToSalesPCUsetime, DeleteFrmTemp, UpdatePCStatusTbl As String
+        Dim sessionID, x As Integer
+        Dim SelectFrmTemp, FwdToSales, FwdToSalesPCUsetime, DeleteFrmTemp, UpdatePCStatusTbl As String
         ' The transaction runs on the connection opened in the constructor. Every command run
         ' while it is open must carry it, which is why it is set on the command before any
         ' statement runs.
@@ -231,12 +231,12 @@ Public Class frmEndShift
                     ' stay in tblTempDebtors and their PCs stay busy, so they carry over to the
                     ' next shift.
                     If UCase(Me.DataGrid1.Item(x, 0)) = UCase("True") Then
-                        rowcount = Me.DataGrid1.Item(x, 9)
+                        sessionID = Me.DataGrid1.Item(x, 9)
                         ' The two '0' literals fill MMegabytes and MBCost for purchase rows. The
                         ' select list must line up with the column list in FwdToSales position by
                         ' position. rlnID links each purchase to its session ID.
-                        INSERTBACKTOTEMP = " Select ShiftID, Productname, Category, Quantity, Price, rlnID, Employee, Comment, Discount,'0','0' from tblTempDebtorSales where rlnID = " & rowcount
-                        FwdToSales = "Insert into tblSales (shiftID,ProductName,ProductCatGry,qnty,Amount,InvoiceID,employee,Reasonfordiscount,Discount,MMegabytes,MBCost)" & INSERTBACKTOTEMP
+                        SelectFrmTemp = " Select ShiftID, Productname, Category, Quantity, Price, rlnID, Employee, Comment, Discount,'0','0' from tblTempDebtorSales where rlnID = " & sessionID
+                        FwdToSales = "Insert into tblSales (shiftID,ProductName,ProductCatGry,qnty,Amount,InvoiceID,employee,Reasonfordiscount,Discount,MMegabytes,MBCost)" & SelectFrmTemp
                         command.CommandText = FwdToSales
                         command.Connection = Me.MyOleDbConnection1
                         command.ExecuteNonQuery()
@@ -246,7 +246,7 @@ Public Class frmEndShift
                         "format(Fix(Timeusedup / 3600),'00') & ':' & " & _
                         "format(Fix((Timeusedup - Fix(Timeusedup / 3600) * 3600)/60),'00') & ':' & " & _
                         " format(Timeusedup - Fix(Timeusedup / 3600)*3600 -Fix((Timeusedup - Fix(Timeusedup / 3600) * 3600)/60)*60,'00') ,CCOST,ddiscount,'0',ID,AcctCreationTime,MMegabytes,MBCost " & _
-                        "from tblTempDebtors where ID = " & rowcount
+                        "from tblTempDebtors where ID = " & sessionID
                         ' Timeusedup holds seconds and is stored in Qnty as an H:M:S string. For
                         ' example, 3725 seconds gives 1 hour, (3725 - 3600) / 60 = 2 minutes and
                         ' 3725 - 3600 - 120 = 5 seconds, so "01:02:05".
@@ -257,7 +257,7 @@ Public Class frmEndShift
                         ' The session is deleted only after both inserts have copied it into
                         ' tblSales. If any step fails, the rollback undoes the whole shift,
                         ' including sessions already moved.
-                        DeleteFrmTemp = "Delete from tblTempDebtors where ID = " & rowcount
+                        DeleteFrmTemp = "Delete from tblTempDebtors where ID = " & sessionID
                         command.CommandText = DeleteFrmTemp
                         command.Connection = Me.MyOleDbConnection1
                         command.ExecuteNonQuery()
