@@ -489,7 +489,6 @@ Partial Public Class clsMDBConn
         Dim MyDataSet3 As DataSet
         Dim myDataTable3 As New DataTable
         Dim i As Integer
-        Dim igenerated As Integer
 
 
         Try
@@ -507,8 +506,7 @@ Partial Public Class clsMDBConn
             ' Only the row count decides here. The PPassword read by the query plays no part in
             ' the new value.
             If i > 0 Then
-                igenerated = NextPasswordValue()
-                CreatePasswordDebtor = igenerated
+                CreatePasswordDebtor = NextPasswordValue()
 
                 myDataApter3.Dispose()
                 MyOleDbConnection1.Close()
@@ -517,15 +515,13 @@ Partial Public Class clsMDBConn
                 Return CreatePasswordDebtor
 
             Else
-                igenerated = 0
                 MyOleDbConnection1.Close()
-                Return igenerated
+                Return 0
 
             End If
         Catch
-            igenerated = 0
             MyOleDbConnection1.Close()
-            Return igenerated
+            Return 0
         End Try
     End Function
 
