@@ -487,10 +487,9 @@ Partial Public Class clsMDBConn
     Public Function setPCNameinTemp(strPswd As String, strPCName As String) As Boolean
         Dim CMND As New OleDbCommand
         Try
-            Dim StrCmd, str_cmndStr As String
+            Dim str_cmndStr As String
             str_cmndStr = "Update tblTemp set PCName = ? where ppassword = ?"
-            StrCmd = str_cmndStr
-            CMND.CommandText = StrCmd
+            CMND.CommandText = str_cmndStr
             CMND.Parameters.AddWithValue("?", If(strPCName, ""))
             CMND.Parameters.AddWithValue("?", If(strPswd, ""))
             MyOleDbConnection1.Open() : CMND.Connection = MyOleDbConnection1 : CMND.ExecuteNonQuery()
