@@ -204,19 +204,17 @@ Partial Public Class clsMDBConn
 
                 Return num
             Else
-                num = 0
                 da.Dispose()
                 MyOleDbConnection1.Close()
-                Return num
+                Return 0
 
             End If
         Catch ex As Exception
             ' Errors also return 0, so a zero total does not distinguish an empty session from a
             ' failure.
-            Dim num As Double = 0
             MyOleDbConnection1.Close()
             If da IsNot Nothing Then da.Dispose()
-            Return num
+            Return 0
         End Try
     End Function
 
