@@ -180,7 +180,7 @@ Partial Public Class clsMDBConn
 
             Dim inK As Integer
 
-            Dim num As Double
+            Dim dbl_Sum As Double
             ' Discount is subtracted once per sale line, not per unit. For example, price 5,
             ' quantity 3 and discount 2 gives 13. The inner join yields no group when a session
             ' has no sales, and the result is then 0.
@@ -197,12 +197,12 @@ Partial Public Class clsMDBConn
             If inK > 0 Then
 
 
-                num = Val(dt.Rows(0).Item(3))
+                dbl_Sum = Val(dt.Rows(0).Item(3))
 
                 da.Dispose()
                 MyOleDbConnection1.Close()
 
-                Return num
+                Return dbl_Sum
             Else
                 da.Dispose()
                 MyOleDbConnection1.Close()
