@@ -367,11 +367,11 @@ Partial Public Class clsMDBConn
             End If
             MyAdapter.Dispose()
             MyOleDbConnection1.Close()
-            Return CInt("0")
+            Return 0
         Catch ex As Exception
             If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
-            Return CInt("0")
+            Return 0
         End Try
     End Function
     Public Function UploadLaptopDeltaTimeInTempDebtors(ByVal Deltatime As Integer, ByVal strPCName As String, ByVal strPSWD As String, ByVal dblBytes As Double, ByVal int_Colourpages As Integer, ByVal int_BWpages As Integer, ByVal int_Lptoptimecorrection As Integer) As Boolean
@@ -484,11 +484,11 @@ Partial Public Class clsMDBConn
             End If
             MyAdapter.Dispose()
             MyOleDbConnection1.Close()
-            Return CInt("-1")
+            Return -1
         Catch ex As Exception
             If MyAdapter IsNot Nothing Then MyAdapter.Dispose()
             MyOleDbConnection1.Close()
-            Return CInt("-1")
+            Return -1
         End Try
     End Function
     Public Function getLaptoptimeusedfromtbltempdebtors(ByVal str_PSWD As String) As String

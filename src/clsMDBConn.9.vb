@@ -418,8 +418,8 @@ Partial Public Class clsMDBConn
         ' The allowance is whole blocks times MB per block. For example, 95 time spent with 30 per
         ' block gives Ceiling(3.17) = 4 blocks; at 50 MB each that is 200 MB. Val turns
         ' non-numeric text into 0.
-        Dim totalmbinpackage As Double = Math.Ceiling(CDbl(Val(txtTimeSpentbycustomer) / CDbl(Val(txtMinutes)))) * Val(Val(txtMB))
-        Dim mbDownloaded As Double = CDbl(Val(txttotalMBDownloaded))
+        Dim totalmbinpackage As Double = Math.Ceiling(Val(txtTimeSpentbycustomer) / Val(txtMinutes)) * Val(txtMB)
+        Dim mbDownloaded As Double = Val(txttotalMBDownloaded)
         Dim chargeamt As String = 0
         Dim tmb As String
         ' With 230 MB downloaded against 200 MB and a cost of 0.5, the 30 MB excess gives "15.00".
