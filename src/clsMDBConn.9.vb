@@ -180,7 +180,7 @@ Partial Public Class clsMDBConn
 
             Dim inK As Integer
 
-            Dim num As Double
+            Dim dbl_Sum As Double
             ' Discount is subtracted once per sale line, not per unit. For example, price 5,
             ' quantity 3 and discount 2 gives 13. The inner join yields no group when a session
             ' has no sales, and the result is then 0.
@@ -197,26 +197,24 @@ Partial Public Class clsMDBConn
             If inK > 0 Then
 
 
-                num = Val(dt.Rows(0).Item(3))
+                dbl_Sum = Val(dt.Rows(0).Item(3))
 
                 da.Dispose()
                 MyOleDbConnection1.Close()
 
-                Return num
+                Return dbl_Sum
             Else
-                num = 0
                 da.Dispose()
                 MyOleDbConnection1.Close()
-                Return num
+                Return 0
 
             End If
         Catch ex As Exception
             ' Errors also return 0, so a zero total does not distinguish an empty session from a
             ' failure.
-            Dim num As Double = 0
             MyOleDbConnection1.Close()
             If da IsNot Nothing Then da.Dispose()
-            Return num
+            Return 0
         End Try
     End Function
 
@@ -420,8 +418,8 @@ Partial Public Class clsMDBConn
         ' The allowance is whole blocks times MB per block. For example, 95 time spent with 30 per
         ' block gives Ceiling(3.17) = 4 blocks; at 50 MB each that is 200 MB. Val turns
         ' non-numeric text into 0.
-        Dim totalmbinpackage As Double = Math.Ceiling(CDbl(Val(txtTimeSpentbycustomer) / CDbl(Val(txtMinutes)))) * Val(Val(txtMB))
-        Dim mbDownloaded As Double = CDbl(Val(txttotalMBDownloaded))
+        Dim totalmbinpackage As Double = Math.Ceiling(Val(txtTimeSpentbycustomer) / Val(txtMinutes)) * Val(txtMB)
+        Dim mbDownloaded As Double = Val(txttotalMBDownloaded)
         Dim chargeamt As String = 0
         Dim tmb As String
         ' With 230 MB downloaded against 200 MB and a cost of 0.5, the 30 MB excess gives "15.00".
