@@ -16,6 +16,7 @@ Public Module Ui
     ''' <summary>How the next message boxes are answered (Yes, OK, No, Cancel).</summary>
     Public Answer As DialogResult = DialogResult.Yes
     Private theMain As MDIForm
+    Private stopping As Boolean
 
     ''' <summary>
     ''' Runs the action on the UI thread and waits for it; its exception is thrown here.
@@ -27,6 +28,11 @@ Public Module Ui
                 uiThread.SetApartmentState(ApartmentState.STA)
                 uiThread.IsBackground = True
                 uiThread.Start()
+                ' Mono aborts a background thread that still runs at exit, and can hang if it paints.
+                AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e)
+                                                                     stopping = True
+                                                                     If Thread.CurrentThread IsNot uiThread Then uiThread.Join(5000)
+                                                                 End Sub
             End If
         End SyncLock
         Dim failure As Exception = Nothing
@@ -51,7 +57,7 @@ Public Module Ui
             Dim action As Action = Nothing
             If work.TryTake(action, 20) Then action()
             Application.DoEvents()
-        Loop
+        Loop Until stopping
     End Sub
 
     ''' <summary>
