@@ -52,6 +52,14 @@ Module ModuleReports
         Return sums
     End Function
 
+    'Each line's amount with the cost of its megabytes, as the detailed report totals a line
+    Public Function WithMBCost(ByVal dt As DataTable) As DataTable
+        For Each row As DataRow In dt.Rows
+            row("Amount") = Num(row("Amount")) + Num(row("MBCost"))
+        Next
+        Return dt
+    End Function
+
     'PC use (contracts and pay-after-PC-use sales) logged on from dte_From to dte_To, both days included
     Public Function PCUseBetween(ByVal dte_From As Date, ByVal dte_To As Date) As DataTable
         Dim objdbconn As New clsMDBConn

@@ -27,7 +27,7 @@ Partial Public Class clsMDBConn
         Dim Ds1 As New DataSet
 
         Try
-            Dim SQlString As String = "Select ProductName, qnty, Amount, Discount, PaymentTime from tblSales where InvoiceID = ? order by ID"
+            Dim SQlString As String = "Select ProductName, qnty, Amount, MBCost, Discount, PaymentTime from tblSales where InvoiceID = ? order by ID"
             MyOleDbConnection1.Open()
             DataAdapt1 = New OleDb.OleDbDataAdapter(SQlString, MyOleDbConnection1)
             DataAdapt1.SelectCommand.Parameters.AddWithValue("?", str_InvoiceID)

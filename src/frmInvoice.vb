@@ -30,7 +30,7 @@ Public Class frmInvoice
 
     Private Sub btnShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShow.Click
         Dim objdbconn As New clsMDBConn
-        Dim dt As DataTable = objdbconn.getDsInvoice(CStr(Val(nudInvoice.Text))).Tables(0)
+        Dim dt As DataTable = WithMBCost(objdbconn.getDsInvoice(CStr(Val(nudInvoice.Text))).Tables(0))
         Dim dbl_Total As Double = SumColumn(dt, "Amount")
 
         If dt.Rows.Count = 0 Then

@@ -31,7 +31,7 @@ Public Class frmSalesDetailed2
         For Each row As DataRow In objdbconn.getDsSalesofShift(str_Shift).Tables(0).Rows
             ' The total of a line is its amount and the cost of its megabytes.
             dsDetailed.tblsalesdetailed2.Addtblsalesdetailed2Row(CDate(row("PaymentTime")).ToString("ddd dd MMM yy HH:mm"), _
-                Num(row("Amount")), Num(row("MMegabytes")), Num(row("MBCost")), Num(row("Amount")) + Num(row("MBCost")), Num(row("Discount")), _
+                Num(row("Amount")), Num(row("MMegabytes")) / 1000000, Num(row("MBCost")), Num(row("Amount")) + Num(row("MBCost")), Num(row("Discount")), _
                 row("ProductCatgry") & "", row("ProductName") & "", row("qnty") & "", Num(row("ID")), row("ShiftID") & "")
         Next
 

@@ -20,7 +20,7 @@ Public Class frmSalesGroupedbyPC
     Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
         Dim str_Shift As String = CStr(Val(nudShift.Text))
-        Dim dt As DataTable = objdbconn.getDsSalesofShift(str_Shift).Tables(0)
+        Dim dt As DataTable = WithMBCost(objdbconn.getDsSalesofShift(str_Shift).Tables(0))
 
         ' A pay-after-PC-use sale carries the PC's name as its product name.
         For x As Integer = dt.Rows.Count - 1 To 0 Step -1

@@ -20,7 +20,7 @@ Public Class frmSalesSummary
     Private Sub ShowShift()
         Dim objdbconn As New clsMDBConn
         Dim str_Shift As String = CStr(Val(nudShift.Text))
-        Dim sums As DataTable = SumByKey(objdbconn.getDsSalesofShift(str_Shift).Tables(0), "Summary", "ProductCatgry", "Discount", "Amount")
+        Dim sums As DataTable = SumByKey(WithMBCost(objdbconn.getDsSalesofShift(str_Shift).Tables(0)), "Summary", "ProductCatgry", "Discount", "Amount")
 
         Me.Text = "Sales summary of shift no. " & str_Shift
         If sums.Rows.Count > 0 Then

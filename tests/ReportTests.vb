@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class ReportTests
     ''' <summary>
-    ''' Shift 1: printing R6, a session on PC1 (01:02:05, R10, MB cost R2, discount R1.50) with a
+    ''' Shift 1: printing R6, a session on PC1 (01:02:05, R10, 150 MB costing R2, discount R1.50) with a
     ''' Coke (R5, discount R0.50), ended by frmEndShift. Shift 2: printing R4, a prepaid session
     ''' R8, a session on PC1 (00:30:00, R5), ended by frmEndShift. Shift 3 (on now): no sales.
     ''' </summary>
@@ -15,7 +15,7 @@ Public Class ReportTests
             conn.SaveprintedPages("Printing", CStr(8 - 2 * int_Shift), "3", "0", "", int_ShiftID, "Admin", "Printing", "15")
             conn.CreateNewSessionDebtor("Jo", "PC1", 1230 + int_Shift, int_ShiftID, 0, -1, "Admin")
             If int_Shift = 1 Then
-                conn.UploadtimeInTempDebtors("1231", 3725, 10, "PC1", 5, 0, 0, 2)
+                conn.UploadtimeInTempDebtors("1231", 3725, 10, "PC1", 150000000, 0, 0, 2)
                 conn.savePCUseDiscount("1.5", "regular", "1231")
                 conn.SaveproductlineDebtor(conn.getIDFromtblTempDebtors("1231"), "Coke", "5", "1", "0.5", "", int_ShiftID, "Admin", "Drinks")
             Else
@@ -57,7 +57,7 @@ Public Class ReportTests
                    Ui.Main().MenuItem5.PerformClick()
                End Sub)
         Assert.Equal({"3|No sales in this shift",
-                      "True|Drinks=5.00,PayAfterPCUse=10.00,Printing=6.00|Total discounts: R2.00     Grand total: R21.00",
+                      "True|Drinks=5.00,PayAfterPCUse=12.00,Printing=6.00|Total discounts: R2.00     Grand total: R23.00",
                       "True|PayAfterPCUse=5.00,Prepaid=8.00,Printing=4.00|Total discounts: R0.00     Grand total: R17.00",
                       "False||Total discounts: R0.00     Grand total: R0.00"}, seen)
         Assert.Empty(Ui.Messages)
@@ -74,6 +74,9 @@ Public Class ReportTests
                                                       f.btnShow.PerformClick()
                                                       seen.Add(f.lblPeriod.Text & "|" & Shown(f.DataGrid1, "productname", "totalcost", f.lblTotal))
                                                   Next
+                                                  f.nudShift.Value = 1
+                                                  f.btnShow.PerformClick()
+                                                  seen.Add(Shown(f.DataGrid1, "productname", "mmegabytes", f.lblPeriod))
                                                   seen.Add(CType(f.DataGrid1.DataSource, DataView).Table.GetType().Name)
                                               Finally
                                                   f.Close()
@@ -84,7 +87,8 @@ Public Class ReportTests
                    Ui.Main().MenuItem4.PerformClick()
                End Sub)
         Assert.Equal({"3 sale line(s)|Coke=5.00,PC1=12.00,Printing=6.00|Amounts: R21.00     MB cost: R2.00     Discounts: R2.00     Total: R23.00",
-                      "0 sale line(s)||Amounts: R0.00     MB cost: R0.00     Discounts: R0.00     Total: R0.00", "tblsalesdetailed2DataTable"}, seen)
+                      "0 sale line(s)||Amounts: R0.00     MB cost: R0.00     Discounts: R0.00     Total: R0.00",
+                      "Coke=0.00,PC1=150.00,Printing=0.00|3 sale line(s)", "tblsalesdetailed2DataTable"}, seen)
         Assert.Empty(Ui.Messages)
     End Sub
 
@@ -131,7 +135,7 @@ Public Class ReportTests
                    MakeSales()
                    Ui.Main().MenuItem29.PerformClick()
                End Sub)
-        Assert.Equal({"PC1=10.00|Total discounts: R1.50     Grand total: R10.00",
+        Assert.Equal({"PC1=12.00|Total discounts: R1.50     Grand total: R12.00",
                       "PC1=5.00|Total discounts: R0.00     Grand total: R5.00",
                       "|Total discounts: R0.00     Grand total: R0.00"}, seen)
         Assert.Empty(Ui.Messages)
@@ -198,7 +202,7 @@ Public Class ReportTests
                    f.Close()
                End Sub)
         Assert.Equal({"Evda Cafe|Thank you" & vbCrLf & "Tax invoice|Goods sold" & vbCrLf & "Bye",
-                      "Coke=5.00,PC1=10.00|Total: R15.00" & vbCrLf & "Includes VAT at 15%: R1.96"}, seen)
+                      "Coke=5.00,PC1=12.00|Total: R17.00" & vbCrLf & "Includes VAT at 15%: R2.22"}, seen)
         Assert.Equal({"There is no sale with invoice number 99."}, Ui.Messages)
     End Sub
 End Class
