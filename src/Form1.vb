@@ -75,6 +75,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -118,6 +119,7 @@ Public Class Form1
                 Dim str_stat As Integer = objbDatabase.CheckIFAcctISLoggedOff(str_Pswd)
                 If str_stat = 0 Then
                     objLoginLogOff.ShowDialog()
+                    objLoginLogOff.Dispose()
                 Else
                     msg = Str_Pcname & " - Prepaid session is logged off, do you want to permit relogin?"
                     response = MsgBox(msg, MsgBoxStyle.Question + MsgBoxStyle.YesNo)
@@ -125,6 +127,7 @@ Public Class Form1
                         ' ReloginAcct runs before the dialog opens. On No, neither runs.
                         objbDatabase.ReloginAcct(str_Pswd, Str_Pcname)
                         objLoginLogOff.ShowDialog()
+                        objLoginLogOff.Dispose()
                     End If
                 End If
             Else
@@ -146,6 +149,7 @@ Public Class Form1
                     ' The password is looked up again here rather than reusing str_Pswd.
                     objbDatabase.Loggoffindatabase(objbDatabase.getPSWDforMostRecentUser(Str_Pcname), Str_Pcname)
                     objnewsession.ShowDialog()
+                    objnewsession.Dispose()
                 End If
             Else
                 ' Only 1 means the last session is logged off. Any other value is treated as still
@@ -156,9 +160,11 @@ Public Class Form1
                     If response = vbYes Then
                         objbDatabase.Loggoffindatabase(objbDatabase.getPSWDforMostRecentUser(Str_Pcname), Str_Pcname)
                         objnewsession.ShowDialog()
+                        objnewsession.Dispose()
                     End If
                 Else
                     objnewsession.ShowDialog()
+                    objnewsession.Dispose()
                 End If
             End If
         ElseIf RdoTransfer.Checked Then
@@ -177,6 +183,7 @@ Public Class Form1
             objfrmnew = New frmTransfer
             objfrmnew.setButtonNo(strMybutton)
             objfrmnew.ShowDialog()
+            objfrmnew.Dispose()
         ElseIf RdoLogOff.Checked Then
             ' Log off here changes only the database; this method does not call LogOffClient.
             str_question = "Prepaid: Are you sure you wan't to log off " & Str_Pcname & "?"
@@ -191,12 +198,14 @@ Public Class Form1
             objNameandSetup.mycaller7 = Me
             objNameandSetup.setButtonNo(strMybutton)
             objNameandSetup.ShowDialog()
+            objNameandSetup.Dispose()
         End If
     End Sub
     Private Sub btnContracts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContracts.Click
         ' Opens the contracts dialog modally, with no box or PC passed in.
         Dim objnewContract As New frmContractsNew
         objnewContract.ShowDialog()
+        objnewContract.Dispose()
     End Sub
     ''' <summary>
     ''' This sends one message and closes; nothing is returned to the caller. Every failure is
@@ -281,6 +290,7 @@ Public Class Form1
     Private Sub btnSellOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSellother.Click
         Dim objFormSellOrderedProducts As New FrmOtherProducts
         objFormSellOrderedProducts.ShowDialog()
+        objFormSellOrderedProducts.Dispose()
     End Sub
 
     ''' <summary>
@@ -344,6 +354,7 @@ Public Class Form1
                 Dim objnewsession As New frmNewSessionPost
                 objnewsession.setPCName(Str_Pcname)
                 objnewsession.ShowDialog()
+                objnewsession.Dispose()
             ElseIf RdoLogOff.Checked Then
                 If object_latestDebtorNameID(3) = "-1" Then
                     MsgBox("No record available to extend/logoff!", MsgBoxStyle.Critical)
@@ -354,10 +365,12 @@ Public Class Form1
                 objextendtime.mycaller = Me
                 objextendtime.setPCName(Str_Pcname)
                 objextendtime.ShowDialog()
+                objextendtime.Dispose()
             ElseIf RdoSetup.Checked Then
                 Dim objsetup As New FrmSetup
                 objsetup.setButtonNo(strMybutton)
                 objsetup.ShowDialog()
+                objsetup.Dispose()
             ElseIf RdoTransfer.Checked Then
                 'we cannot transfer laptops, display appropriate message
                 If objbDatabase.checkifboxisaLaptop(strMybutton) = True Then
@@ -367,11 +380,13 @@ Public Class Form1
                 Dim objtransfer As New frmtransferPost
                 objtransfer.setPCName(Str_Pcname)
                 objtransfer.ShowDialog()
+                objtransfer.Dispose()
             ElseIf RdoCharge.Checked Then
                 ' No PC name or box is passed, so Edit cost is not tied to the box that was
                 ' clicked.
                 Dim objEditUnpaidAccts As New FrmUnpaidAcctsPC
                 objEditUnpaidAccts.ShowDialog()
+                objEditUnpaidAccts.Dispose()
 
             End If
         Catch
@@ -416,6 +431,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -624,6 +640,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -670,6 +687,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -716,6 +734,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -763,6 +782,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -809,6 +829,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -855,6 +876,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -901,6 +923,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -947,6 +970,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -993,6 +1017,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1039,6 +1064,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1085,6 +1111,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1131,6 +1158,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1177,6 +1205,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1223,6 +1252,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1269,6 +1299,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1315,6 +1346,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1361,6 +1393,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If
@@ -1407,6 +1440,7 @@ Public Class Form1
                 objNewSessionPostLaptop.setPCName(str_Pcname)
                 objNewSessionPostLaptop.setbuttonNumber(PCPosition)
                 objNewSessionPostLaptop.ShowDialog()
+                objNewSessionPostLaptop.Dispose()
             Else
                 PrepayPostPayRoutine(PCPosition, btn)
             End If

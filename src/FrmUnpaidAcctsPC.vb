@@ -196,6 +196,7 @@ Public Class FrmUnpaidAcctsPC
                     objSellDebtor.setPCName(CStr(DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)))
                     ' ShowDialog blocks, so this list closes only after the payment dialog does.
                     objSellDebtor.ShowDialog()
+                    objSellDebtor.Dispose()
                     Close()
                 End If
             Case Else
@@ -214,6 +215,7 @@ Public Class FrmUnpaidAcctsPC
             objSellDebtor.Text = "Process payment (password-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 0) & ";  PC Name-" & DataGrid1(DataGrid1.CurrentCell.RowNumber, 1) & ")"
             objSellDebtor.setPCName(CStr(DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)))
             objSellDebtor.ShowDialog()
+            objSellDebtor.Dispose()
             Close()
         End If
 

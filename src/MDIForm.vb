@@ -1118,6 +1118,7 @@ Public Class MDIForm
         Try
             Dim frmToolZ As New frmAllunpaidaccts
             frmToolZ.ShowDialog()
+            frmToolZ.Dispose()
 
 
         Catch
@@ -1162,6 +1163,7 @@ Public Class MDIForm
         bl_Proceedtoendshift = False
         Dim frmEndShift As New frmEndShift
         frmEndShift.ShowDialog()
+        frmEndShift.Dispose()
 
         If bl_Proceedtoendshift Then proceedtoEndshift()
 
@@ -1199,38 +1201,45 @@ Public Class MDIForm
     Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
         Dim frmToolZ As New frmShiftHistory
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
 
     End Sub
 
     Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         Dim frmToolZ As New FrmChangeServerPSWD
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frmToolZ As New frmEmployees
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
         Dim frmToolZ As New frmContractTimeCostMain
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         Dim frmToolZ As New frmProductsandPrices
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
         Dim frmToolZ As New frmCompanyDetails
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
 
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         Dim frmToolZ As New frmSalesSummary
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
 
     End Sub
 
@@ -1259,16 +1268,19 @@ Public Class MDIForm
     Private Sub MenuItem4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Dim frmToolZ As New frmSalesDetailed2
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         Dim frmToolZ As New frmInvoice
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
         Dim frmHelpTopic As New frmAbout()
         frmHelpTopic.ShowDialog()
+        frmHelpTopic.Dispose()
         Dim myclsMDBUtil As New clsMDBConn
     End Sub
 
@@ -1292,11 +1304,13 @@ Public Class MDIForm
 
         Dim frmToolZ As New frmTimeUtilizeByDate
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frmToolZ As New frmTimeUtilizeByPC
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
 
     End Sub
 
@@ -1305,27 +1319,32 @@ Public Class MDIForm
 
         Dim frmToolZ As New frmDownloadSetting
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
 
         Dim frmToolZ As New frmDownloadCoasting
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
         Dim frmToolZ As New PCUsePriceSetup
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem21_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frmToolZ As New TaxInvoiceSettings
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
         Dim frmToolZ As New frmContractBalances
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
     Public Sub minimizeMDI()
         Me.WindowState = FormWindowState.Minimized
@@ -1333,22 +1352,26 @@ Public Class MDIForm
     Private Sub MenuItem29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem29.Click
         Dim frmToolZ As New frmSalesGroupedbyPC
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
         Dim frmnameofcomputer As New frmNameofThisComputer
         frmnameofcomputer.ShowDialog()
+        frmnameofcomputer.Dispose()
 
     End Sub
 
     Private Sub MenuItem31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         Dim frmToolZ As New frmSalesDetailed2
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
         Dim frmToolZ As New frmTimeUtilizeByDate
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem23_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
@@ -1362,21 +1385,25 @@ Public Class MDIForm
     Private Sub MenuItem21_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
         Dim frmToolZ As New TaxInvoiceSettings
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem11_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         Dim frmToolZ As New frmEmployees
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem25_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         Dim frmToolZ As New frmDownloadSetting
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         Dim frmToolZ As New frmPrintMonitorSettings
         frmToolZ.ShowDialog()
+        frmToolZ.Dispose()
     End Sub
 
     Private Sub MenuItem36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
@@ -1403,6 +1430,7 @@ Public Class MDIForm
         Dim frmshutdownpc As New frmShutDownClient()
         frmshutdownpc.SetGUI("Shut down", "Shut down a specific client PC")
         frmshutdownpc.ShowDialog()
+        frmshutdownpc.Dispose()
         g_strparameterTHREAD = "02"
         If g_bl_ShutDownPCs Then ShutdownclientCaller(g_strIpNumberTHREAD)
     End Sub
@@ -1412,6 +1440,7 @@ Public Class MDIForm
         Dim frmshutdownpc As New frmShutDownClient()
         frmshutdownpc.SetGUI("Reboot", "Reboot a specific client PC")
         frmshutdownpc.ShowDialog()
+        frmshutdownpc.Dispose()
         g_strparameterTHREAD = "03"
         If g_bl_ShutDownPCs Then ShutdownclientCaller(g_strIpNumberTHREAD)
     End Sub
@@ -1440,6 +1469,7 @@ Public Class MDIForm
         Dim frmshutdownpc As New frmShutDownClient()
         frmshutdownpc.SetGUI("Log Off", "Log Off Windows for a specific client PC")
         frmshutdownpc.ShowDialog()
+        frmshutdownpc.Dispose()
         g_strparameterTHREAD = "01"
         If g_bl_ShutDownPCs Then ShutdownclientCaller(g_strIpNumberTHREAD)
     End Sub
@@ -1503,6 +1533,7 @@ Public Class MDIForm
         Dim frmshutdownpc As New frmChangeClientPSWD()
         frmshutdownpc.SetGUI("Change password", "Change client override password for a specific client PC")
         frmshutdownpc.ShowDialog()
+        frmshutdownpc.Dispose()
         g_strparameterTHREAD = "04"
         If g_bl_resetClientOverridePSWD Then ChangeClientOverridePSWDCaller(g_strIpNumberTHREAD)
     End Sub
@@ -1514,6 +1545,7 @@ Public Class MDIForm
         g_bl_resetClientOverridePSWD = False
         Dim frmNewOverridePSWD As New frmNewClientOverridePSWD
         frmNewOverridePSWD.ShowDialog()
+        frmNewOverridePSWD.Dispose()
         If g_bl_resetClientOverridePSWD = False Then Exit Sub
         dttempipaddresses = myclsMDBConn.getPCsForShuttingDown()
         For i = 0 To dttempipaddresses.Rows.Count - 1

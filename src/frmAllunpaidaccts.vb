@@ -186,6 +186,7 @@ Public Class frmAllunpaidaccts
                     frm.Text = "Process payment (password-" & Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 0) & ";  PC Name-" & Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1) & ")"
                     frm.setPCName(Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1))
                     frm.ShowDialog()
+                    frm.Dispose()
 
                     ' Payment may remove the row, so the list is reloaded once the dialog closes.
                     Me.populateGrid()
@@ -208,6 +209,7 @@ Public Class frmAllunpaidaccts
             frm.Text = "Process payment (password-" & Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 0) & ";  PC Name-" & Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1) & ")"
             frm.setPCName(Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1))
             frm.ShowDialog()
+            frm.Dispose()
 
             Me.populateGrid()
         End If

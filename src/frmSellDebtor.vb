@@ -582,6 +582,7 @@ Public Class frmSellDebtor
         ' carry over. Saving continues only if it is true once the dialog closes.
         g_blCompleteTransaction = False
         frmpayment.ShowDialog()
+        frmpayment.Dispose()
 
         If g_blCompleteTransaction = False Then Exit Sub
         'save payment etc
@@ -904,6 +905,7 @@ Public Class frmSellDebtor
         frmDiscount.lblCostbeforediscount.Text = Me.lblCostbeforediscount.Text
         frmDiscount.lblNetCost.Text = Me.txtCharge.Text
         frmDiscount.ShowDialog()
+        frmDiscount.Dispose()
 
     End Sub
 
@@ -916,5 +918,6 @@ Public Class frmSellDebtor
         Dim frm As New frmCategory
         txtCat.Text = ""
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class
